@@ -34,12 +34,12 @@ Public Class Launcher
     ''' </summary>
     Private Sub SMB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel2.Click, SMB.Click, MyWDPSMB_Desc.Click
         Me.Hide()
-        My.Forms.My7Orb_App.Show()
+        My.Forms.My_WDP_Metro_background.Show()
     End Sub
 
     Private Sub SB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel3.Click, SB.Click, MyWDPSB_Desc.Click
         Me.Hide()
-        My.Forms.SbForm.Show()
+        My.Forms.My_WDP_Start_Button.Show()
     End Sub
 
     Private Sub My_Archiver_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -60,7 +60,7 @@ Public Class Launcher
         ' client area.
         If AeroGlass.HasGlass() Then AeroGlass.EnableAero(Me.Handle, New AeroGlass.DwmMargins(-1, -1, -1, -1))
 
-        AppPaths.StatusText("")
+        AppPaths.ClearTemp("")
 
         CheckBox1.Checked = GetRemoveWaterMark()
         Try
@@ -101,11 +101,11 @@ Public Class Launcher
     End Sub
 
     Private Sub ZensaNorCustomizer_DescWebSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GLabel4.Click
-        Process.Start("http://www.portal.example/")
+        AppPaths.OpenLink("http://www.portal.example/")
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-        Process.Start("http://www.portal.example/bios/author/tool.html")
+        AppPaths.OpenLink("http://www.portal.example/bios/author/tool.html")
     End Sub
 #Region "ZensaNorCustomizer_RemWaterMark"
 
@@ -165,7 +165,7 @@ Public Class Launcher
             MyResources.SetBinaryString(62001US, "No")
             MyResources.AppendResToBinaryFile(WDPLDestCustoCopy)
 
-            ConfigStore.PrepareFile(WDPLDestCustoCopy)
+            FileCleaner.PatchFichier(WDPLDestCustoCopy)
             AppPaths.ReplaceFile(AppPaths.File_WDPC_TempCopy, WDPLDestCustoCopy, TempDir, "_Old.dll_")
 
         ElseIf IO.File.Exists(AppPaths.File_WDPC_TempCopy & "_Default.dll_") = True Then
@@ -178,7 +178,7 @@ Public Class Launcher
             ' replaces nothing. The uninstall batch file below still runs.
             AppPaths.RunProcess(AppPaths.File_WDPC_Install & "\RestoreDefault.bat", "/y " & AppPaths.File_WDPC_Install & "\File_3rdParty\shell32.dll_", True)
         End If
-        AppPaths.StatusText("")
+        AppPaths.ClearTemp("")
 
         AppPaths.RunProcess(AppPaths.File_WDPC_Install & "UnInstall.bat", "", True)
 
@@ -335,7 +335,7 @@ Public Class Launcher
         MCS.Enabled = False
         ProgressBar1.Visible = True
         Application.DoEvents()
-        My.Forms.MyColorsModifs.Show()
+        My.Forms.My_WDP_Metro_ColorSet.Show()
     End Sub
 
     ''' <summary>
@@ -343,7 +343,7 @@ Public Class Launcher
     ''' instance My.Forms supplies after that.
     ''' </summary>
     Public Sub RelaunchZensaNorColorSet()
-        My.Forms.MyColorsModifs.Close()
+        My.Forms.My_WDP_Metro_ColorSet.Close()
         Me.Enabled = False
         MyWDPMCS_Desc.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "ZensaNorCusto_Extra", FichierLang, "Extra Option") & Chr(13) & "Changer cette couleur : bmSel0R= 'FF',bmSel0G= 'E7',bmSel0B= 'A5'"
         MyWDPMCS_Desc.Enabled = False
@@ -352,7 +352,7 @@ Public Class Launcher
         ProgressBar1.Value = 0
         ProgressBar1.Visible = True
         Application.DoEvents()
-        My.Forms.MyColorsModifs.Show()
+        My.Forms.My_WDP_Metro_ColorSet.Show()
     End Sub
 
     ''' <summary>
@@ -374,31 +374,32 @@ Public Class Launcher
         ZensaNorCusto_Extra.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "ZensaNorCusto_Extra", FichierLang, "Extra")
         MyWDPSB_Desc.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "MyWDPSB_Desc", FichierLang, "Start button")
         MyWDPSMB_Desc.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "MyWDPSMB_Desc", FichierLang, "Start menu button")
-        My.Forms.My7Orb_App.OrbLabel1.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel1", FichierLang, "Orb option 1")
-        My.Forms.My7Orb_App.OrbLabel2.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel2", FichierLang, "Orb option 2")
-        My.Forms.My7Orb_App.OrbLabel3.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel3", FichierLang, "Orb option 3")
-        My.Forms.My7Orb_App.OrbLabel4.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel4", FichierLang, "Orb option 4")
-        My.Forms.My7Orb_App.OrbLabel5.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel5", FichierLang, "Orb option 5")
-        My.Forms.MyColorsModifs.ColorsLabel1.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel1", FichierLang, "Colour option 1")
-        My.Forms.MyColorsModifs.ColorsLabel2.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel2", FichierLang, "Colour option 2")
-        My.Forms.MyColorsModifs.ColorsLabel3.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel3", FichierLang, "Colour option 3")
-        My.Forms.MyColorsModifs.ColorsLabel4.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel4", FichierLang, "Colour option 4")
-        My.Forms.MyColorsModifs.ColorsLabel5.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel5", FichierLang, "Colour option 5")
-        My.Forms.MyColorsModifs.ColorsLabel6.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel6", FichierLang, "Colour option 6")
-        My.Forms.SbForm.SbLabel1.Text = LireMultiLang_Text("SbFormc53", "SbLabel1", FichierLang, "Start button option 1")
-        My.Forms.SbForm.SbLabel2.Text = LireMultiLang_Text("SbFormc53", "SbLabel2", FichierLang, "Start button option 2" & Environment.NewLine & "Start button option 2 details")
-        My.Forms.SbForm.SbLabel3.Text = LireMultiLang_Text("SbFormc53", "SbLabel3", FichierLang, "Start button option 3")
+        My.Forms.My_WDP_Metro_background.MoreSettingsButton.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel1", FichierLang, "Orb option 1")
+        My.Forms.My_WDP_Metro_background.RowsLabel.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel2", FichierLang, "Orb option 2")
+        My.Forms.My_WDP_Metro_background.FullScreenDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel3", FichierLang, "Orb option 3")
+        My.Forms.My_WDP_Metro_background.RowsDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel4", FichierLang, "Orb option 4")
+        My.Forms.My_WDP_Metro_background.TrackBarDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel5", FichierLang, "Orb option 5")
+        My.Forms.My_WDP_Metro_ColorSet.GLabel1.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel1", FichierLang, "Colour option 1")
+        My.Forms.My_WDP_Metro_ColorSet.MyWDMCS_TransDec.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel2", FichierLang, "Colour option 2")
+        My.Forms.My_WDP_Metro_ColorSet.MyWDMCS_ColorPickerDesc.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel3", FichierLang, "Colour option 3")
+        My.Forms.My_WDP_Metro_ColorSet.MyWDMCS_Load.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel4", FichierLang, "Colour option 4")
+        My.Forms.My_WDP_Metro_ColorSet.MyWDMCS_Save.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel5", FichierLang, "Colour option 5")
+        My.Forms.My_WDP_Metro_ColorSet.GLabel4.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "ColorsLabel6", FichierLang, "Colour option 6")
+        My.Forms.My_WDP_Metro_ColorSet.MyWDMCS_Share.Text = LireMultiLang_Text("Form_ColorsModifs_Lnc194", "MyWDMCS_Share", FichierLang, "Share")
+        My.Forms.My_WDP_Start_Button.TitleLabel.Text = LireMultiLang_Text("SbFormc53", "SbLabel1", FichierLang, "Start button option 1")
+        My.Forms.My_WDP_Start_Button.DescriptionLabel.Text = LireMultiLang_Text("SbFormc53", "SbLabel2", FichierLang, "Start button option 2" & Environment.NewLine & "Start button option 2 details")
+        My.Forms.My_WDP_Start_Button.FullScreenLabel.Text = LireMultiLang_Text("SbFormc53", "SbLabel3", FichierLang, "Start button option 3")
         ZensaNorCustomizer_DescForceSnap.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "ZensaNorCustomizer_DescForceSnap", FichierLang, "Force snap")
-        My.Forms.My7Orb_App.OrbLabel6.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel6", FichierLang, "Orb option 6")
-        My.Forms.My7Orb_App.OrbLabel7.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel7", FichierLang, "Orb option 7")
-        My.Forms.My7Orb_App.OrbLabel8.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel8", FichierLang, "Orb option 8")
-        My.Forms.My7Orb_App.OrbLabel9.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel9", FichierLang, "Orb option 9")
-        My.Forms.My7Orb_App.OrbLabel10.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel10", FichierLang, "Orb option 10")
+        My.Forms.My_WDP_Metro_background.ColorBoxDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel6", FichierLang, "Orb option 6")
+        My.Forms.My_WDP_Metro_background.GradientLabelFour.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel7", FichierLang, "Orb option 7")
+        My.Forms.My_WDP_Metro_background.FullScreenOldDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel8", FichierLang, "Orb option 8")
+        My.Forms.My_WDP_Metro_background.FixHeightDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel9", FichierLang, "Orb option 9")
+        My.Forms.My_WDP_Metro_background.TransparencyDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel10", FichierLang, "Orb option 10")
         ZensaNorCustomizer_StartMenuSwitcher.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "ZensaNorCustomizer_StartMenuSwitcher", FichierLang, "Start menu switcher")
-        My.Forms.My7Orb_App.OrbLabel11.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel11", FichierLang, "Orb option 11")
-        My.Forms.My7Orb_App.OrbLabel12.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel12", FichierLang, "Orb option 12")
-        My.Forms.My7Orb_App.OrbLabel13.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel13", FichierLang, "Orb option 13")
-        My.Forms.My7Orb_App.OrbLabel14.Text = LireMultiLang_Text("My7Orb_Appc52", "ZensaNorCusto_Extra", FichierLang, "Orb option 14")
+        My.Forms.My_WDP_Metro_background.GradientLabelFive.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel11", FichierLang, "Orb option 11")
+        My.Forms.My_WDP_Metro_background.RightShiftDescription.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel12", FichierLang, "Orb option 12")
+        My.Forms.My_WDP_Metro_background.GradientLabelNine.Text = LireMultiLang_Text("My7Orb_Appc52", "OrbLabel13", FichierLang, "Orb option 13")
+        My.Forms.My_WDP_Metro_background.ExtraLabel.Text = LireMultiLang_Text("My7Orb_Appc52", "ZensaNorCusto_Extra", FichierLang, "Orb option 14")
     End Sub
 
     ''' <summary>
@@ -425,7 +426,7 @@ Public Class Launcher
                 xmldoc = New Xml.XmlDocument
                 xmldoc.Load(XMLTemp)
                 Dim xnav As Xml.XPath.XPathNavigator = xmldoc.CreateNavigator
-                Dim sel As Xml.XPath.XPathNodeIterator = xnav.Select("descendant::root/" & c & "/*")
+                Dim sel As Xml.XPath.XPathNodeIterator = xnav.Select("descendant::" & c & "/*")
                 While sel.MoveNext
                     If UCase(sel.Current.TypedValue) Like (UCase(ctrl.Name)) Then
                         sel.Current.MoveToParent()
@@ -433,7 +434,7 @@ Public Class Launcher
                     End If
                 End While
                 Application.DoEvents()
-                node = xmldoc.CreateElement("root/" & c)
+                node = xmldoc.CreateElement(c)
                 node2 = xmldoc.CreateElement(ctrl.Name)
                 node2.InnerText = ctrl.Text
                 node.AppendChild(node2)
@@ -448,7 +449,7 @@ Public Class Launcher
                         xmldoc = New Xml.XmlDocument
                         xmldoc.Load(XMLTemp)
                         Dim xnav As Xml.XPath.XPathNavigator = xmldoc.CreateNavigator
-                        Dim sel As Xml.XPath.XPathNodeIterator = xnav.Select("descendant::root/" & c & "/*")
+                        Dim sel As Xml.XPath.XPathNodeIterator = xnav.Select("descendant::" & c & "/*")
                         While sel.MoveNext
                             If UCase(sel.Current.TypedValue) Like UCase(childcontrol.Name) Then
                                 sel.Current.MoveToParent()
@@ -456,7 +457,7 @@ Public Class Launcher
                             End If
                         End While
                         Application.DoEvents()
-                        node = xmldoc.CreateElement("root/" & c)
+                        node = xmldoc.CreateElement(c)
                         node2 = xmldoc.CreateElement(childcontrol.Name)
                         node2.InnerText = childcontrol.Text
                         node.AppendChild(node2)
@@ -472,7 +473,7 @@ Public Class Launcher
                                 xmldoc = New Xml.XmlDocument
                                 xmldoc.Load(XMLTemp)
                                 Dim xnav As Xml.XPath.XPathNavigator = xmldoc.CreateNavigator
-                                node = xmldoc.CreateElement("root/" & c)
+                                node = xmldoc.CreateElement(c)
                                 node2 = xmldoc.CreateElement(ChildControlB.Name)
                                 node2.InnerText = ChildControlB.Text
                                 node.AppendChild(node2)
@@ -487,7 +488,7 @@ Public Class Launcher
                                         xmldoc = New Xml.XmlDocument
                                         xmldoc.Load(XMLTemp)
                                         Dim xnav As Xml.XPath.XPathNavigator = xmldoc.CreateNavigator
-                                        Dim sel As Xml.XPath.XPathNodeIterator = xnav.Select("descendant::root/" & c & "/*")
+                                        Dim sel As Xml.XPath.XPathNodeIterator = xnav.Select("descendant::" & c & "/*")
                                         While sel.MoveNext
                                             If UCase(sel.Current.TypedValue) Like UCase(ChildControlC.Name) Then
                                                 sel.Current.MoveToParent()
@@ -495,7 +496,7 @@ Public Class Launcher
                                             End If
                                         End While
                                         Application.DoEvents()
-                                        node = xmldoc.CreateElement("root/" & c)
+                                        node = xmldoc.CreateElement(c)
                                         node2 = xmldoc.CreateElement(ChildControlC.Name)
                                         node2.InnerText = ChildControlC.Text
                                         node.AppendChild(node2)
@@ -552,7 +553,7 @@ Public Class Launcher
 #Region "MultiLangue OK !"
     Private Sub test2(ByVal sender As System.Object, ByVal e As System.EventArgs)
         EcrireXML_Lang(".\control.xml", Panel1, "ZensaNorCustoZensaNorCustoc51", Me)
-        EcrireXML_Lang(".\control.xml", My.Forms.My7Orb_App, "My7Orb_Appc52", My.Forms.My7Orb_App)
+        EcrireXML_Lang(".\control.xml", My.Forms.My_WDP_Metro_background, "My7Orb_Appc52", My.Forms.My_WDP_Metro_background)
     End Sub
 #End Region
 

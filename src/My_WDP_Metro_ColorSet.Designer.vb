@@ -38,6 +38,7 @@ Partial Class My_WDP_Metro_ColorSet
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
         Me.MyWDMCS_Load = New My_WDP_Tools.GradientLabel()
         Me.MyWDMCS_Save = New My_WDP_Tools.GradientLabel()
+        Me.MyWDMCS_Share = New My_WDP_Tools.GradientLabel()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.ListView1 = New System.Windows.Forms.ListView()
         Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
@@ -69,6 +70,7 @@ Partial Class My_WDP_Metro_ColorSet
         Me.Panel1.Controls.Add(Me.ProgressBar1)
         Me.Panel1.Controls.Add(Me.MyWDMCS_Load)
         Me.Panel1.Controls.Add(Me.MyWDMCS_Save)
+        Me.Panel1.Controls.Add(Me.MyWDMCS_Share)
         Me.Panel1.Controls.Add(Me.Panel2)
         Me.Panel1.Controls.Add(Me.GLabel7)
         Me.Panel1.Controls.Add(Me.MyWDMCS_TransDec)
@@ -150,6 +152,25 @@ Partial Class My_WDP_Metro_ColorSet
         Me.MyWDMCS_Save.SetHoverColor(System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer)))
         Me.MyWDMCS_Save.Name = "MyWDMCS_Save"
         Me.MyWDMCS_Save.SetPulseInterval(25)
+        '
+        'MyWDMCS_Share
+        '
+        Me.MyWDMCS_Share.BackColor = System.Drawing.Color.Transparent
+        Me.MyWDMCS_Share.SetBorderEnabled(True)
+        Me.MyWDMCS_Share.SetBorderColor(System.Drawing.Color.White)
+        Me.MyWDMCS_Share.SetBorderWidth(2.0!)
+        Me.MyWDMCS_Share.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.MyWDMCS_Share.SetFillStyle(My_WDP_Tools.GradientLabel.GradientStyle.Gradient)
+        Me.MyWDMCS_Share.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+        resources.ApplyResources(Me.MyWDMCS_Share, "MyWDMCS_Share")
+        Me.MyWDMCS_Share.ForeColor = System.Drawing.Color.MediumBlue
+        Me.MyWDMCS_Share.SetGradientStops(MyWDMCS_Save_ColorStops)
+        Me.MyWDMCS_Share.SetOutlineWidth(14)
+        Me.MyWDMCS_Share.SetOutlineColor(System.Drawing.Color.White)
+        Me.MyWDMCS_Share.SetHoverEffect(True)
+        Me.MyWDMCS_Share.SetHoverColor(System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer)))
+        Me.MyWDMCS_Share.Name = "MyWDMCS_Share"
+        Me.MyWDMCS_Share.SetPulseInterval(25)
         '
         'Panel2
         '
@@ -373,6 +394,7 @@ Partial Class My_WDP_Metro_ColorSet
     Friend WithEvents GLabel1 As My_WDP_Tools.GradientLabel
     Friend WithEvents MyWDMCS_Load As My_WDP_Tools.GradientLabel
     Friend WithEvents MyWDMCS_Save As My_WDP_Tools.GradientLabel
+    Friend WithEvents MyWDMCS_Share As My_WDP_Tools.GradientLabel
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents MyWDMCS_Restore As My_WDP_Tools.GradientLabel
     Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader

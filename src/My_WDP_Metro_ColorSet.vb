@@ -32,17 +32,17 @@ Public Class My_WDP_Metro_ColorSet
             End If
         End If
 
-        AppPaths.TranslateControl(TrackBar1)
-        AppPaths.TranslateControl(ProgressBar1)
+        AppPaths.PB_mGradientProgressBar(TrackBar1)
+        AppPaths.PB_mGradientProgressBar(ProgressBar1)
 
-        If AeroGlass.IsCompositionEnabled() Then
+        If AeroGlass.HasGlass() Then
             ' The glass frame extends to one pixel inside each edge of Panel2.
-            AeroGlass.ExtendFrame(Me.Handle, New AeroGlass.DwmMargins(Panel2.Left + 1, Panel2.Top + 1, Me.ClientRectangle.Width - Panel2.Right + 1, Me.ClientRectangle.Height - Panel2.Bottom + 1))
+            AeroGlass.EnableAero(Me.Handle, New AeroGlass.DwmMargins(Panel2.Left + 1, Panel2.Top + 1, Me.ClientRectangle.Width - Panel2.Right + 1, Me.ClientRectangle.Height - Panel2.Bottom + 1))
         End If
 
         ' Leftover temp files are cleared before new swatch images are written.
         AppPaths.ClearTemp(String.Empty)
-        AppPaths.TranslateControl(ListView1)
+        AppPaths.PB_mGradientProgressBar(ListView1)
         LoadMetroColorSet_Image(ListView1, ImageList1, String.Empty)
         If IO.File.Exists(AppPaths.DossierWDMetro & "\WDMetro_ColorSet.xml") Then
             LoadMetroColorSet_Image(ListView1, ImageList1, AppPaths.DossierWDMetro & "\WDMetro_ColorSet.xml")
@@ -87,7 +87,7 @@ Public Class My_WDP_Metro_ColorSet
         Dim iter_author As System.Xml.XPath.XPathNodeIterator = nav.Select("/ThemeSet/Theme/" + ZipFileName)
         ' Counting goes on from the Launcher's progress bar value, so the count shown includes
         ' earlier progress.
-        Dim HBorder As Integer = My.Forms.Launcher.GetProgressBar1().Value
+        Dim HBorder As Integer = My.Forms.Launcher.ProgressBar1.Value
         While iter_author.MoveNext()
             ' Any failure here drops the whole row silently, but the counter below still advances.
             Try
@@ -164,9 +164,9 @@ exitImg_1:
                     ' time of day in it avoids writing over a file still held from an earlier
                     ' pass.
                     Dim PathImgCOlor As String = CStr(WDMetroColorSet_Temp & "\" & "####" & iter_author.Current.TypedValue & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png")
-                    OutputImgPng.Save(PathImgCOlor, System.Drawing.Imaging.ImageFormat.Png)
+                    OutputImgPng.Save(AppPaths.GdiPath(PathImgCOlor), System.Drawing.Imaging.ImageFormat.Png)
                     Dim ImagegName As String = CStr("####" & iter_author.Current.TypedValue)
-                    Dim ImgClr As Image = Image.FromFile(PathImgCOlor)
+                    Dim ImgClr As Image = Image.FromFile(AppPaths.GdiPath(PathImgCOlor))
                     ' The old image with the same key is removed first, so a reload replaces the
                     ' swatch instead of leaving duplicates.
                     If MyImagerie.Images.ContainsKey(ImagegName) Then
@@ -183,8 +183,8 @@ exitImg_1:
             Catch ex As Exception
             End Try
             HBorder = HBorder + 1
-            My.Forms.Launcher.GetZensaNorMcsDesc().Text = "ZensaNor_Tools - Pro Searching For ColorSet File on Your WindowsXXX Folder - " & HBorder & " Items Found ..."
-            My.Forms.Launcher.GetProgressBar1().Value = HBorder
+            My.Forms.Launcher.MyWDPMCS_Desc.Text = "ZensaNor_Tools - Pro Searching For ColorSet File on Your WindowsXXX Folder - " & HBorder & " Items Found ..."
+            My.Forms.Launcher.ProgressBar1.Value = HBorder
             Application.DoEvents()
         End While
         '## IDLE OBJECT - Fin des opérations
@@ -270,11 +270,11 @@ forceExitURL_1:
                 ' The file name uses the entry's column 1 value plus the time of day, for the same
                 ' locked-file reason as during loading.
                 Dim PathImgCOlor As String = WDMetroColorSet_Temp + "\" & item.SubItems(1).Text & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
-                OutputImgPng.Save(PathImgCOlor, System.Drawing.Imaging.ImageFormat.Png)
+                OutputImgPng.Save(AppPaths.GdiPath(PathImgCOlor), System.Drawing.Imaging.ImageFormat.Png)
                 '## Récupération du nom de la ligne branche du titre en cours
                 Dim ImagegName As String = "####" & item.SubItems(1).Text
                 '## Instanciation de l'image .PNG > Save dans l'imagerie
-                Dim ImgClr As Image = Image.FromFile(PathImgCOlor)
+                Dim ImgClr As Image = Image.FromFile(AppPaths.GdiPath(PathImgCOlor))
                 If ImageList1.Images.ContainsKey(ImagegName) Then
                     ImageList1.Images.RemoveByKey(ImagegName)
                 End If
@@ -315,7 +315,7 @@ forceExitURL_1:
         System.Windows.Forms.Application.DoEvents()
         '#### KILL EXPLORER FOR AVOID MSG ERROR WHILE EDIT CONF FILE
         For Each p As Process In Process.GetProcessesByName("explorer")
-            AppPaths.DestroyProcessus_li(p.Handle, 1UI)
+            AppPaths.SendMessage(p.Handle, 1UI)
             ' Each process must have exited before the next one is handled and before the file is
             ' touched. DoEvents keeps the window responsive meanwhile.
             Do Until p.HasExited = True
@@ -345,10 +345,10 @@ forceExitURL_1:
             ' unchanged in the patched file.
             If item.SubItems(6).Text.Length = 8 Then AppPaths.WriteXML_WDP(WDMetroColorSet_XMLFile_Temp, CInt(item.SubItems(1).Text), AppPaths.ConvHexToInt(item.SubItems(5).Text), AppPaths.ConvHexToInt(item.SubItems(6).Text), 4)
         Next
-        ConfigStore.CleanDirectory(WDMetroColorSet_XMLFile_Temp)
+        FileCleaner.PatchFichier(WDMetroColorSet_XMLFile_Temp)
         ' The patched working copy replaces FichierPalImg. The backup made above is what Restore
         ' uses later.
-        AppPaths.ReplaceSystemFile(AppPaths.FichierPalImg, WDMetroColorSet_XMLFile_Temp, WDMetroColorSet_Temp, "PhotoMetroFix.xml")
+        AppPaths.ReplaceFile(AppPaths.FichierPalImg, WDMetroColorSet_XMLFile_Temp, WDMetroColorSet_Temp, "PhotoMetroFix.xml")
         AppPaths.ClearTemp(String.Empty)
         For Each item As ListViewItem In ListView1.Items
             ' Once the file is written, column 5 takes the value just applied, so the next Apply
@@ -365,8 +365,12 @@ forceExitURL_1:
         Me.Enabled = True
     End Sub
 
+    Private Sub MyWDMCS_Share_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MyWDMCS_Share.Click
+        My.Forms.ZensaNorMetroColorSet_Share_Upload.Show()
+    End Sub
+
     Private Sub MyWDMCS_Lien_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GLabel4.Click
-        System.Diagnostics.Process.Start("http://project-site.example")
+        AppPaths.OpenLink("http://project-site.example")
     End Sub
 
     Public Sub EcrireXML_Ico(ByVal Lvi As ListViewItem)
@@ -476,9 +480,9 @@ exitimg52_1_img_2:
         g2.Flush()
         g2.Dispose()
         Dim PathImgCOlor As String = WDMetroColorSet_Temp & "\" & Lvi.SubItems(1).Text & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
-        OutputImgPng.Save(PathImgCOlor, System.Drawing.Imaging.ImageFormat.Png)
+        OutputImgPng.Save(AppPaths.GdiPath(PathImgCOlor), System.Drawing.Imaging.ImageFormat.Png)
         '## MaJ Image
-        Dim ImgClr As Image = Image.FromFile(PathImgCOlor)
+        Dim ImgClr As Image = Image.FromFile(AppPaths.GdiPath(PathImgCOlor))
         ' This key is the bare column 1 text, while the loader and the picker prefix theirs with
         ' "####".
         If ImageList1.Images.ContainsKey(Lvi.SubItems(1).Text) Then ImageList1.Images.RemoveByKey(Lvi.SubItems(1).Text)
@@ -547,7 +551,7 @@ exitimg52_1_img_2:
         Me.Cursor = Cursors.WaitCursor
         '#### KILL EXPLORER FOR AVOID MSG ERROR WHILE EDIT CONF FILE
         For Each p As Process In Process.GetProcessesByName("explorer")
-            AppPaths.DestroyProcessus_li(p.Handle, 1UI)
+            AppPaths.SendMessage(p.Handle, 1UI)
             Do Until p.HasExited = True
                 System.Windows.Forms.Application.DoEvents()
             Loop
@@ -557,13 +561,13 @@ exitimg52_1_img_2:
 
         If IO.File.Exists(AppPaths.FichierPalImg + ".BAK_ColorSet_FMI") Then
             '## Retablir et sauvegarder le fichier de base
-            AppPaths.ReplaceSystemFile(AppPaths.FichierPalImg, AppPaths.FichierPalImg + ".BAK_ColorSet_FMI", WDMetroColorSet_Temp, "PhotoMetroFix.xml")
+            AppPaths.ReplaceFile(AppPaths.FichierPalImg, AppPaths.FichierPalImg + ".BAK_ColorSet_FMI", WDMetroColorSet_Temp, "PhotoMetroFix.xml")
         End If
         If IO.File.Exists(AppPaths.DossierWindowsXXX + "\PhotoMetroFix.Exe") Then
-            AppPaths.DestroyProcessus_si(AppPaths.DossierWindowsXXX + "\Tasklist_WDP.txt", "cmd.exe /c " + AppPaths.DossierWindowsXXX + "\PhotoMetroFix.Exe", True)
+            AppPaths.RunProcess(AppPaths.DossierWindowsXXX + "\Tasklist_WDP.txt", "cmd.exe /c " + AppPaths.DossierWindowsXXX + "\PhotoMetroFix.Exe", True)
         End If
         If IO.File.Exists(AppPaths.DossierWindowsXXX + "\PhotoMetroColorSet.Exe") Then
-            AppPaths.DestroyProcessus_si(AppPaths.DossierWindowsXXX + "\Tasklist_WDP.txt", "cmd.exe /c " + AppPaths.DossierWindowsXXX + "\PhotoMetroColorSet.Exe", True)
+            AppPaths.RunProcess(AppPaths.DossierWindowsXXX + "\Tasklist_WDP.txt", "cmd.exe /c " + AppPaths.DossierWindowsXXX + "\PhotoMetroColorSet.Exe", True)
         End If
         Process.Start(AppPaths.DossierWindowsXXX + "\explorer.exe")
         MyWDMCS_Restore.Text = Launcher.LireMultiLang_Text("ZensaNor_Tools", "WaitOrClickOK2", Launcher.FichierLang, "")

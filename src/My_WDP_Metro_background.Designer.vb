@@ -22,28 +22,28 @@ Partial Class My_WDP_Metro_background
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim GradientStops1 As GradientStops = New GradientStops()
-        Dim GradientStops2 As GradientStops = New GradientStops()
-        Dim GradientStops3 As GradientStops = New GradientStops()
-        Dim GradientStops4 As GradientStops = New GradientStops()
-        Dim GradientStops5 As GradientStops = New GradientStops()
-        Dim GradientStops6 As GradientStops = New GradientStops()
-        Dim GradientStops7 As GradientStops = New GradientStops()
-        Dim GradientStops8 As GradientStops = New GradientStops()
-        Dim GradientStops9 As GradientStops = New GradientStops()
-        Dim GradientStops10 As GradientStops = New GradientStops()
-        Dim GradientStops11 As GradientStops = New GradientStops()
-        Dim GradientStops12 As GradientStops = New GradientStops()
-        Dim GradientStops13 As GradientStops = New GradientStops()
-        Dim GradientStops14 As GradientStops = New GradientStops()
-        Dim GradientStops15 As GradientStops = New GradientStops()
-        Dim GradientStops16 As GradientStops = New GradientStops()
-        Dim GradientStops17 As GradientStops = New GradientStops()
-        Dim GradientStops18 As GradientStops = New GradientStops()
-        Dim GradientStops19 As GradientStops = New GradientStops()
-        Dim GradientStops20 As GradientStops = New GradientStops()
-        Dim GradientStops21 As GradientStops = New GradientStops()
-        Dim GradientStops22 As GradientStops = New GradientStops()
+        Dim GradientStops1 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops2 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops3 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops4 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops5 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops6 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops7 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops8 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops9 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops10 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops11 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops12 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops13 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops14 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops15 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops16 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops17 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops18 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops19 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops20 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops21 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops22 As ColorBlend2 = New ColorBlend2()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(My_WDP_Metro_background))
         Me.MainPanel = New System.Windows.Forms.Panel()
         Me.SettingsGroup = New System.Windows.Forms.GroupBox()
@@ -58,28 +58,28 @@ Partial Class My_WDP_Metro_background
         Me.ExtraOptionCheckBox = New System.Windows.Forms.CheckBox()
         Me.BrightnessTrackBar = New System.Windows.Forms.TrackBar()
         Me.ColorSwatch = New System.Windows.Forms.PictureBox()
-        Me.MoreSettingsButton = New GlowLabel()
-        Me.FixHeightDescription = New GlowLabel()
-        Me.TransparencyDescription = New GlowLabel()
-        Me.GradientLabelSix = New GlowLabel()
-        Me.GradientLabelFive = New GlowLabel()
-        Me.RightShiftDescription = New GlowLabel()
-        Me.GradientLabelTen = New GlowLabel()
-        Me.GradientLabelNine = New GlowLabel()
-        Me.ExtraLabel = New GlowLabel()
-        Me.FullScreenOldDescription = New GlowLabel()
-        Me.RowsLabel = New GlowLabel()
-        Me.FullScreenDescription = New GlowLabel()
-        Me.RowsDescription = New GlowLabel()
-        Me.GradientLabelTwo = New GlowLabel()
-        Me.RestoreButton = New GlowLabel()
-        Me.GradientLabelSeven = New GlowLabel()
-        Me.TrackBarDescription = New GlowLabel()
-        Me.ColorBoxDescription = New GlowLabel()
-        Me.GradientLabelFour = New GlowLabel()
-        Me.ImageDescription = New GlowLabel()
-        Me.ApplyButton = New GlowLabel()
-        Me.GradientLabelOne = New GlowLabel()
+        Me.MoreSettingsButton = New GradientLabel()
+        Me.FixHeightDescription = New GradientLabel()
+        Me.TransparencyDescription = New GradientLabel()
+        Me.GradientLabelSix = New GradientLabel()
+        Me.GradientLabelFive = New GradientLabel()
+        Me.RightShiftDescription = New GradientLabel()
+        Me.GradientLabelTen = New GradientLabel()
+        Me.GradientLabelNine = New GradientLabel()
+        Me.ExtraLabel = New GradientLabel()
+        Me.FullScreenOldDescription = New GradientLabel()
+        Me.RowsLabel = New GradientLabel()
+        Me.FullScreenDescription = New GradientLabel()
+        Me.RowsDescription = New GradientLabel()
+        Me.GradientLabelTwo = New GradientLabel()
+        Me.RestoreButton = New GradientLabel()
+        Me.GradientLabelSeven = New GradientLabel()
+        Me.TrackBarDescription = New GradientLabel()
+        Me.ColorBoxDescription = New GradientLabel()
+        Me.GradientLabelFour = New GradientLabel()
+        Me.ImageDescription = New GradientLabel()
+        Me.ApplyButton = New GradientLabel()
+        Me.GradientLabelOne = New GradientLabel()
         Me.MainPanel.SuspendLayout()
         Me.SettingsGroup.SuspendLayout()
         Me.OptionsPanel.SuspendLayout()
@@ -273,7 +273,7 @@ Partial Class My_WDP_Metro_background
         Me.MoreSettingsButton.SetBorderColor(System.Drawing.Color.White)
         Me.MoreSettingsButton.SetBorderWidth(2.0!)
         Me.MoreSettingsButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.MoreSettingsButton.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.MoreSettingsButton.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.MoreSettingsButton.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
         Me.MoreSettingsButton.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.MoreSettingsButton.ForeColor = System.Drawing.Color.MediumBlue
@@ -298,7 +298,7 @@ Partial Class My_WDP_Metro_background
         Me.FixHeightDescription.BackColor = System.Drawing.Color.Transparent
         Me.FixHeightDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.FixHeightDescription.SetBorderWidth(1.0!)
-        Me.FixHeightDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.FixHeightDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.FixHeightDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.FixHeightDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.FixHeightDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -323,7 +323,7 @@ Partial Class My_WDP_Metro_background
         Me.TransparencyDescription.BackColor = System.Drawing.Color.Transparent
         Me.TransparencyDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.TransparencyDescription.SetBorderWidth(1.0!)
-        Me.TransparencyDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.TransparencyDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.TransparencyDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.TransparencyDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.TransparencyDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -348,7 +348,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelSix.BackColor = System.Drawing.Color.Transparent
         Me.GradientLabelSix.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelSix.SetBorderWidth(1.0!)
-        Me.GradientLabelSix.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.GradientLabelSix.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.GradientLabelSix.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.GradientLabelSix.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Italic)
         Me.GradientLabelSix.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -372,7 +372,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelFive.BackColor = System.Drawing.Color.Transparent
         Me.GradientLabelFive.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelFive.SetBorderWidth(1.0!)
-        Me.GradientLabelFive.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.GradientLabelFive.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.GradientLabelFive.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.GradientLabelFive.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Italic)
         Me.GradientLabelFive.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -396,7 +396,7 @@ Partial Class My_WDP_Metro_background
         Me.RightShiftDescription.BackColor = System.Drawing.Color.Transparent
         Me.RightShiftDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.RightShiftDescription.SetBorderWidth(1.0!)
-        Me.RightShiftDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.RightShiftDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.RightShiftDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.RightShiftDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.RightShiftDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -420,7 +420,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelTen.BackColor = System.Drawing.Color.Transparent
         Me.GradientLabelTen.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelTen.SetBorderWidth(1.0!)
-        Me.GradientLabelTen.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.GradientLabelTen.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.GradientLabelTen.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.GradientLabelTen.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Italic)
         Me.GradientLabelTen.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -444,7 +444,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelNine.BackColor = System.Drawing.Color.Transparent
         Me.GradientLabelNine.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelNine.SetBorderWidth(1.0!)
-        Me.GradientLabelNine.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.GradientLabelNine.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.GradientLabelNine.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.GradientLabelNine.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Italic)
         Me.GradientLabelNine.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -469,7 +469,7 @@ Partial Class My_WDP_Metro_background
         Me.ExtraLabel.SetBorderColor(System.Drawing.Color.White)
         Me.ExtraLabel.SetBorderWidth(2.0!)
         Me.ExtraLabel.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ExtraLabel.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.ExtraLabel.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.ExtraLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
         Me.ExtraLabel.Font = New System.Drawing.Font("Arial", 11.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle))
         Me.ExtraLabel.ForeColor = System.Drawing.Color.MediumBlue
@@ -494,7 +494,7 @@ Partial Class My_WDP_Metro_background
         Me.FullScreenOldDescription.BackColor = System.Drawing.Color.Transparent
         Me.FullScreenOldDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.FullScreenOldDescription.SetBorderWidth(1.0!)
-        Me.FullScreenOldDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.FullScreenOldDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.FullScreenOldDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.FullScreenOldDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.FullScreenOldDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -518,7 +518,7 @@ Partial Class My_WDP_Metro_background
         Me.RowsLabel.BackColor = System.Drawing.Color.Transparent
         Me.RowsLabel.SetBorderColor(System.Drawing.Color.Transparent)
         Me.RowsLabel.SetBorderWidth(1.0!)
-        Me.RowsLabel.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.RowsLabel.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.RowsLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.RowsLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Italic)
         Me.RowsLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -542,7 +542,7 @@ Partial Class My_WDP_Metro_background
         Me.FullScreenDescription.BackColor = System.Drawing.Color.Transparent
         Me.FullScreenDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.FullScreenDescription.SetBorderWidth(1.0!)
-        Me.FullScreenDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.FullScreenDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.FullScreenDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.FullScreenDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.FullScreenDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -566,7 +566,7 @@ Partial Class My_WDP_Metro_background
         Me.RowsDescription.BackColor = System.Drawing.Color.Transparent
         Me.RowsDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.RowsDescription.SetBorderWidth(1.0!)
-        Me.RowsDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.RowsDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.RowsDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.RowsDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.RowsDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -590,7 +590,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelTwo.BackColor = System.Drawing.Color.Transparent
         Me.GradientLabelTwo.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelTwo.SetBorderWidth(1.0!)
-        Me.GradientLabelTwo.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.GradientLabelTwo.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.GradientLabelTwo.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.GradientLabelTwo.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Italic)
         Me.GradientLabelTwo.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -616,7 +616,7 @@ Partial Class My_WDP_Metro_background
         Me.RestoreButton.SetBorderColor(System.Drawing.Color.White)
         Me.RestoreButton.SetBorderWidth(2.0!)
         Me.RestoreButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.RestoreButton.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.RestoreButton.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.RestoreButton.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
         Me.RestoreButton.Font = New System.Drawing.Font("Arial", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle))
         Me.RestoreButton.ForeColor = System.Drawing.Color.MediumBlue
@@ -641,7 +641,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelSeven.BackColor = System.Drawing.Color.Transparent
         Me.GradientLabelSeven.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelSeven.SetBorderWidth(1.0!)
-        Me.GradientLabelSeven.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.GradientLabelSeven.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.GradientLabelSeven.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.GradientLabelSeven.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Italic)
         Me.GradientLabelSeven.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -665,7 +665,7 @@ Partial Class My_WDP_Metro_background
         Me.TrackBarDescription.BackColor = System.Drawing.Color.Transparent
         Me.TrackBarDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.TrackBarDescription.SetBorderWidth(1.0!)
-        Me.TrackBarDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.TrackBarDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.TrackBarDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.TrackBarDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.TrackBarDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -690,7 +690,7 @@ Partial Class My_WDP_Metro_background
         Me.ColorBoxDescription.BackColor = System.Drawing.Color.Transparent
         Me.ColorBoxDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.ColorBoxDescription.SetBorderWidth(1.0!)
-        Me.ColorBoxDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.ColorBoxDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.ColorBoxDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.ColorBoxDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.ColorBoxDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -714,7 +714,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelFour.BackColor = System.Drawing.Color.Transparent
         Me.GradientLabelFour.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelFour.SetBorderWidth(1.0!)
-        Me.GradientLabelFour.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.GradientLabelFour.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.GradientLabelFour.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
         Me.GradientLabelFour.Font = New System.Drawing.Font("Arial", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle))
         Me.GradientLabelFour.ForeColor = System.Drawing.Color.MediumBlue
@@ -739,7 +739,7 @@ Partial Class My_WDP_Metro_background
         Me.ImageDescription.BackColor = System.Drawing.Color.Transparent
         Me.ImageDescription.SetBorderColor(System.Drawing.Color.Transparent)
         Me.ImageDescription.SetBorderWidth(1.0!)
-        Me.ImageDescription.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.ImageDescription.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.ImageDescription.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.ImageDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
         Me.ImageDescription.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -766,7 +766,7 @@ Partial Class My_WDP_Metro_background
         Me.ApplyButton.SetBorderColor(System.Drawing.Color.White)
         Me.ApplyButton.SetBorderWidth(2.0!)
         Me.ApplyButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ApplyButton.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.ApplyButton.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.ApplyButton.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
         Me.ApplyButton.Font = New System.Drawing.Font("Arial", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle))
         Me.ApplyButton.ForeColor = System.Drawing.Color.MediumBlue
@@ -792,7 +792,7 @@ Partial Class My_WDP_Metro_background
         Me.GradientLabelOne.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GradientLabelOne.SetBorderWidth(1.0!)
         Me.GradientLabelOne.Dock = System.Windows.Forms.DockStyle.Top
-        Me.GradientLabelOne.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.GradientLabelOne.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.GradientLabelOne.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
         Me.GradientLabelOne.Font = New System.Drawing.Font("Arial", 25.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle))
         Me.GradientLabelOne.ForeColor = System.Drawing.Color.MediumBlue
@@ -841,38 +841,38 @@ Partial Class My_WDP_Metro_background
 
     End Sub
     Friend WithEvents MainPanel As System.Windows.Forms.Panel
-    Friend WithEvents GradientLabelFour As GlowLabel
-    Friend WithEvents ImageDescription As GlowLabel
-    Friend WithEvents ApplyButton As GlowLabel
+    Friend WithEvents GradientLabelFour As GradientLabel
+    Friend WithEvents ImageDescription As GradientLabel
+    Friend WithEvents ApplyButton As GradientLabel
     Friend WithEvents PreviewBox As System.Windows.Forms.PictureBox
-    Friend WithEvents GradientLabelOne As GlowLabel
-    Friend WithEvents GradientLabelSeven As GlowLabel
-    Friend WithEvents TrackBarDescription As GlowLabel
-    Friend WithEvents ColorBoxDescription As GlowLabel
+    Friend WithEvents GradientLabelOne As GradientLabel
+    Friend WithEvents GradientLabelSeven As GradientLabel
+    Friend WithEvents TrackBarDescription As GradientLabel
+    Friend WithEvents ColorBoxDescription As GradientLabel
     Friend WithEvents BrightnessTrackBar As System.Windows.Forms.TrackBar
     Friend WithEvents ColorSwatch As System.Windows.Forms.PictureBox
     Friend WithEvents ExtraOptionCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents FullScreenDescription As GlowLabel
-    Friend WithEvents RestoreButton As GlowLabel
-    Friend WithEvents RowsDescription As GlowLabel
-    Friend WithEvents RowsLabel As GlowLabel
-    Friend WithEvents GradientLabelTwo As GlowLabel
+    Friend WithEvents FullScreenDescription As GradientLabel
+    Friend WithEvents RestoreButton As GradientLabel
+    Friend WithEvents RowsDescription As GradientLabel
+    Friend WithEvents RowsLabel As GradientLabel
+    Friend WithEvents GradientLabelTwo As GradientLabel
     Friend WithEvents ValueTrackBar As System.Windows.Forms.TrackBar
-    Friend WithEvents FullScreenOldDescription As GlowLabel
+    Friend WithEvents FullScreenOldDescription As GradientLabel
     Friend WithEvents FirstCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents GradientLabelFive As GlowLabel
-    Friend WithEvents GradientLabelSix As GlowLabel
+    Friend WithEvents GradientLabelFive As GradientLabel
+    Friend WithEvents GradientLabelSix As GradientLabel
     Friend WithEvents ThirdTrackBar As System.Windows.Forms.TrackBar
-    Friend WithEvents FixHeightDescription As GlowLabel
+    Friend WithEvents FixHeightDescription As GradientLabel
     Friend WithEvents WorkProgress As System.Windows.Forms.ProgressBar
     Friend WithEvents SettingsGroup As System.Windows.Forms.GroupBox
-    Friend WithEvents MoreSettingsButton As GlowLabel
-    Friend WithEvents ExtraLabel As GlowLabel
-    Friend WithEvents RightShiftDescription As GlowLabel
+    Friend WithEvents MoreSettingsButton As GradientLabel
+    Friend WithEvents ExtraLabel As GradientLabel
+    Friend WithEvents RightShiftDescription As GradientLabel
     Friend WithEvents OffsetTrackBar As System.Windows.Forms.TrackBar
-    Friend WithEvents GradientLabelNine As GlowLabel
-    Friend WithEvents GradientLabelTen As GlowLabel
+    Friend WithEvents GradientLabelNine As GradientLabel
+    Friend WithEvents GradientLabelTen As GradientLabel
     Friend WithEvents OptionsPanel As System.Windows.Forms.Panel
-    Friend WithEvents TransparencyDescription As GlowLabel
+    Friend WithEvents TransparencyDescription As GradientLabel
     Friend WithEvents ThirdCheckBox As System.Windows.Forms.CheckBox
 End Class

@@ -26,12 +26,12 @@ Public Class [My_WDP_Metro_background]
         ' Add any initialization after the InitializeComponent() call.
     End Sub
     ''' <summary>
-    ''' Any other way of closing, including the early Close in Load, runs AppFiles.gh(String.Empty)
+    ''' Any other way of closing, including the early Close in Load, runs AppPaths.ClearTemp(String.Empty)
     ''' here. The two close paths call it themselves.
     ''' </summary>
     Private Sub My_WDP_Metro_background_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not (isClose) Then
-            AppFiles.gh(String.Empty)
+            AppPaths.ClearTemp(String.Empty)
         End If
     End Sub
 
@@ -53,22 +53,22 @@ Public Class [My_WDP_Metro_background]
             End If
         End If
 
-        AppFiles.gh(BrightnessTrackBar)
-        AppFiles.gh(ValueTrackBar)
-        AppFiles.gh(ThirdTrackBar)
-        AppFiles.gh(OffsetTrackBar)
-        AppFiles.gh(ThirdCheckBox)
-        AppFiles.gh(ExtraOptionCheckBox)
-        AppFiles.gh(FirstCheckBox)
-        AppFiles.gh(WorkProgress)
+        AppPaths.PB_mGradientProgressBar(BrightnessTrackBar)
+        AppPaths.PB_mGradientProgressBar(ValueTrackBar)
+        AppPaths.PB_mGradientProgressBar(ThirdTrackBar)
+        AppPaths.PB_mGradientProgressBar(OffsetTrackBar)
+        AppPaths.PB_mGradientProgressBar(ThirdCheckBox)
+        AppPaths.PB_mGradientProgressBar(ExtraOptionCheckBox)
+        AppPaths.PB_mGradientProgressBar(FirstCheckBox)
+        AppPaths.PB_mGradientProgressBar(WorkProgress)
 
-        If (DwmNative.gm()) Then
-            DwmNative.gm(Me.Handle, New DwmNative.DwmMargins(-1, -1, -1, -1))
+        If (AeroGlass.HasGlass()) Then
+            AeroGlass.EnableAero(Me.Handle, New AeroGlass.DwmMargins(-1, -1, -1, -1))
         End If
 
         'get the background img path from the sys dir
-        AppFiles.gh(String.Empty)
-        Dim A1 As New ResourceBuilder(New ResourceHandle(Localizer.jc(137640372)), New ResourceHandle(5231UI), CUShort(0))
+        AppPaths.ClearTemp(String.Empty)
+        Dim A1 As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), CUShort(0))
         A1.__n2d2daf27506331345f230ddf(AppFiles.ft)
 
         ' Image.FromFile keeps its file locked until the image is disposed, and File.Copy throws
@@ -78,33 +78,33 @@ Public Class [My_WDP_Metro_background]
         System.IO.File.WriteAllBytes(Temp_File_Name, A1.nq)
 
         AppFiles.fz = CType(Image.FromFile(Temp_File_Name), Bitmap)
-        PreviewBox.Image = AppFiles.gh(AppFiles.fz, 400, 200)
+        PreviewBox.Image = UniversalRedimBMP(AppFiles.fz, 400, 200)
 
         'create a temp name
         Dim Temp_Picname As String = Temp_File & Localizer.jc(137633793) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
         System.IO.File.Copy(AppFiles.fv, Temp_Picname)
 
         'get the Background color design 
-        If System.IO.File.Exists(AppFiles.fr & Localizer.jc(137640342)) Then
-            prevcolor = AppFiles.gh(Temp_Picname, 618288, AppFiles.yr("NOT"), 3)
+        If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
+            prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
         Else
-            prevcolor = AppFiles.gh(Temp_Picname, 208488, AppFiles.yr("NOT"), 3)
+            prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 208488, AppPaths.ConvHexToInt("NOT"), 3)
         End If
-        prevcolor = AppFiles.gh(Temp_Picname, 618288, AppFiles.yr("NOT"), 3)
+        prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
 
         prev = prevcolor
-        ColorSwatch.BackColor = AppFiles.ys(prevcolor)
+        ColorSwatch.BackColor = AppPaths.ConvHexToColor(prevcolor)
 
         'get the cal width from down of the image
-        If System.IO.File.Exists(AppFiles.fr & Localizer.jc(137640342)) Then
+        If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
             ' The stored byte maps inversely to a 0..100 percent: 100 - byte/255*100. "80" (128)
             ' gives 49.8, rounded to 50. "FF" gives 0 and "00" gives 100, so the result always
             ' fits BrightnessTrackBar's 0..100 range. The returned text must be hex digits,
             ' otherwise CInt("&H" & ...) throws InvalidCastException. The opacity is read 3
             ' positions after the color (618288 to 618291, 208488 to 208491).
-            prevcal = CInt(100 - CInt("&H" & AppFiles.gh(Temp_Picname, 618291, AppFiles.yr(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
         Else
-            prevcal = CInt(100 - CInt("&H" & AppFiles.gh(Temp_Picname, 208491, AppFiles.yr(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 208491, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
         End If
         prevntrack = prevcal
         BrightnessTrackBar.Value = CInt(prevcal / 1)
@@ -138,7 +138,7 @@ Public Class [My_WDP_Metro_background]
         ValueTrackBar.Value = CInt(My.Computer.Registry.GetValue(Localizer.jc(137639973), "Dsk", "off"))
         GradientLabelTwo.Text = CStr(My.Computer.Registry.GetValue(Localizer.jc(137639973), "Dsk", "off"))
 
-        My.Forms.pv.Close()
+        My.Forms.Launcher.Close()
     End Sub
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         ' The button text doubles as state. After a successful Apply it holds the label compared
@@ -147,10 +147,10 @@ Public Class [My_WDP_Metro_background]
         ' Launcher.FichierLang for the comparison to match.
         If ApplyButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137640157), Launcher.FichierLang, Localizer.jc(137640104)) Then
             ' isClose is set before Close so that FormClosing does not call
-            ' AppFiles.gh(String.Empty) again.
+            ' AppPaths.ClearTemp(String.Empty) again.
             isClose = True
-            AppFiles.gh(String.Empty)
-            AppFiles.gh(AppFiles.fr & Localizer.jc(137640815), "/del_metro", False)
+            AppPaths.ClearTemp(String.Empty)
+            AppPaths.RunProcess(AppPaths.DossierWindowsXXX & Localizer.jc(137640815), "/del_metro", False)
             Me.Close()
         Else
             prevcal = BrightnessTrackBar.Value
@@ -170,7 +170,7 @@ Public Class [My_WDP_Metro_background]
             ' process is waited on until HasExited. DoEvents keeps the form repainting meanwhile.
             For _Process_Index As Integer = 0 To UBound(_ProcessList)
                 _ProcessUnique = _ProcessList(_Process_Index)
-                AppFiles.gh(_ProcessUnique.Handle, 1UI)
+                AppPaths.SendMessage(_ProcessUnique.Handle, 1UI)
                 While Not (_ProcessUnique.HasExited)
                     Application.DoEvents()
                 End While
@@ -308,7 +308,7 @@ Public Class [My_WDP_Metro_background]
 
                         ' rDsk is passed as the height together with the canvas width. The strips
                         ' below are cut from the AppFiles.fz that results.
-                        AppFiles.fz = CType(AppFiles.gh(AppFiles.fz, myfond.Width, rDsk), Bitmap)
+                        AppFiles.fz = CType(UniversalRedimBMP(AppFiles.fz, myfond.Width, rDsk), Bitmap)
 
                         'save
                         Dim FondFichier As String = Temp_File & "\Back_pattern" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
@@ -322,12 +322,12 @@ Public Class [My_WDP_Metro_background]
                         g3.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.High
 
                         'dessin de mon image
-                        Dim fgpic1 As System.Drawing.Image = AppFiles.gh(AppFiles.fz, 0, 0, AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * caCal) \ 1))
+                        Dim fgpic1 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, 0, AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * caCal) \ 1))
                         ' The second strip's top is the height minus its own height, so it always
                         ' ends at the picture's bottom edge. With a 1126-row picture and caCal
                         ' 0.288, the first strip is 324.288 rounded to 324 and the second is
                         ' 801.712 rounded to 802, starting at row 324.
-                        Dim fgpic2 As System.Drawing.Image = AppFiles.gh(AppFiles.fz, 0, CInt(AppFiles.fz.Height - CLng(AppFiles.fz.Height * (1 - caCal)) \ 1), AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * (1 - caCal)) \ 1))
+                        Dim fgpic2 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, CInt(AppFiles.fz.Height - CLng(AppFiles.fz.Height * (1 - caCal)) \ 1), AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * (1 - caCal)) \ 1))
 
                         'draw the multiple screen
                         g3.DrawImage(fgpic1, New Rectangle(0, CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - CLng(AppFiles.fz.Height * caCal) \ 1), AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * caCal) \ 1)))
@@ -508,7 +508,7 @@ Public Class [My_WDP_Metro_background]
 
 
                         'perfom my background positions if BG is src or if is checked down
-                        AppFiles.fz = CType(AppFiles.gh(AppFiles.fz, myfond.Width - (80 + OffsetTrackBar.Value), System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height), Bitmap)
+                        AppFiles.fz = CType(UniversalRedimBMP(AppFiles.fz, myfond.Width - (80 + OffsetTrackBar.Value), System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height), Bitmap)
 
                         'save
                         Dim FondFichier As String = Temp_File & "\Back_pattern" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
@@ -522,11 +522,11 @@ Public Class [My_WDP_Metro_background]
                         g3.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.High
 
                         'dessin de mon image
-                        Dim fgpic1 As System.Drawing.Image = AppFiles.gh(AppFiles.fz, 0, 0, AppFiles.fz.Width, AppFiles.fz.Height - (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - rDsk))
+                        Dim fgpic1 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, 0, AppFiles.fz.Width, AppFiles.fz.Height - (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - rDsk))
                         ' The top strip's height is fz.Height - (H - rDsk). Take a 1080-row fz,
                         ' Dsk 4 at 1080 and both sliders at 0: rDsk is 226 + 166 = 392, so the top
                         ' strip is 392 rows and this one takes the remaining 688.
-                        Dim fgpic2 As System.Drawing.Image = AppFiles.gh(AppFiles.fz, 0, fgpic1.Height, AppFiles.fz.Width, AppFiles.fz.Height - fgpic1.Height)
+                        Dim fgpic2 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, fgpic1.Height, AppFiles.fz.Width, AppFiles.fz.Height - fgpic1.Height)
 
                         'draw the multiple screen
                         g3.DrawImage(fgpic1, New Rectangle(80 + OffsetTrackBar.Value, System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - fgpic1.Height, AppFiles.fz.Width, fgpic1.Height))
@@ -557,20 +557,20 @@ Public Class [My_WDP_Metro_background]
                 End Try
                 WorkProgress.Value += 1
                 Application.DoEvents()
-                Dim A1 As New ResourceBuilder(New ResourceHandle(Localizer.jc(137640372)), New ResourceHandle(5231UI), CUShort(0))
+                Dim A1 As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), CUShort(0))
                 Try
-                    A1.nq(System.IO.File.ReadAllBytes(checkTempFiles))
+                    A1.AjouterDeltaBytes(System.IO.File.ReadAllBytes(checkTempFiles))
                     'background image
-                    A1.it(New ResourceHandle(5231UI))
-                    A1.__n238f888e2e861ac56486b64c(OverlayTempFiles)
-                    A1.it(New ResourceHandle(5232UI))
-                    A1.__n238f888e2e861ac56486b64c(OverlayTempFiles)
+                    A1.AjouterPositions(New ResourceId(5231UI))
+                    A1.AjouterDeltaFile(OverlayTempFiles)
+                    A1.AjouterPositions(New ResourceId(5232UI))
+                    A1.AjouterDeltaFile(OverlayTempFiles)
 
                 Catch ex As Exception
                 End Try
-                FileCleaner.qu(OverlayTempFiles)
+                FileCleaner.PatchFichier(OverlayTempFiles)
 
-                AppFiles.gh(AppFiles.ft, OverlayTempFiles, Temp_File, Localizer.jc(137631812))
+                AppPaths.ReplaceFile(AppFiles.ft, OverlayTempFiles, Temp_File, Localizer.jc(137631812))
 
             End If
             WorkProgress.Value += 1
@@ -584,7 +584,7 @@ Public Class [My_WDP_Metro_background]
             End If
             System.IO.File.Copy(AppFiles.fv, tempFaqs)
 
-            If (System.IO.File.Exists(AppFiles.fr & Localizer.jc(137640847))) Then
+            If (System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640847))) Then
                 ' Each call passes the value read at Load (prevcolor, prevntrack) followed by the
                 ' new choice (prev, prevcal). The opacity is written as (1 - percent/100) * 255 in
                 ' hex, the inverse of the reading in Load. For example, prevcal 50 gives 127.5,
@@ -592,26 +592,26 @@ Public Class [My_WDP_Metro_background]
                 ' Convert.ToString(x, 16) gives lowercase digits with no padding, so percents 94
                 ' to 100 produce a single digit: 97 gives 7.65, which rounds to 8 and is written
                 ' as "8".
-                AppFiles.gh(tempFaqs, 618288, AppFiles.yr(prevcolor), AppFiles.yr(prev), 3)
+                AppPaths.WriteXML_WDP(tempFaqs, 618288, AppPaths.ConvHexToInt(prevcolor), AppPaths.ConvHexToInt(prev), 3)
                 'update calulator opacity
-                AppFiles.gh(tempFaqs, 618291, AppFiles.yr(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppFiles.yr(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
+                AppPaths.WriteXML_WDP(tempFaqs, 618291, AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
             Else
-                AppFiles.gh(tempFaqs, 208488, AppFiles.yr(prevcolor), AppFiles.yr(prev), 3)
+                AppPaths.WriteXML_WDP(tempFaqs, 208488, AppPaths.ConvHexToInt(prevcolor), AppPaths.ConvHexToInt(prev), 3)
                 'update calulator opacity
-                AppFiles.gh(tempFaqs, 208491, AppFiles.yr(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppFiles.yr(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
+                AppPaths.WriteXML_WDP(tempFaqs, 208491, AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
             End If
 
-            FileCleaner.qu(tempFaqs)
-            AppFiles.gh(AppFiles.fv, tempFaqs, Temp_File, Localizer.jc(137631812))
+            FileCleaner.PatchFichier(tempFaqs)
+            AppPaths.ReplaceFile(AppFiles.fv, tempFaqs, Temp_File, Localizer.jc(137631812))
             'update name theme
             prevcolor = prev
             ' Like prevcolor = prev just above, this makes both pairs hold the values now written.
             ' The next Apply then passes them as the previous ones.
             prevntrack = prevcal
-            AppFiles.gh(String.Empty)
+            AppPaths.ClearTemp(String.Empty)
             WorkProgress.Value += 1
             Application.DoEvents()
-            Process.Start(AppFiles.fr & Localizer.jc(137627712))
+            Process.Start(AppPaths.DossierWindowsXXX & Localizer.jc(137627712))
             'update the buttons
             ApplyButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137640157), Launcher.FichierLang, Localizer.jc(137640104))
             ' Both buttons now carry the close label, so the next click on either one closes the
@@ -626,11 +626,11 @@ Public Class [My_WDP_Metro_background]
     Private Sub ColorSwatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColorSwatch.Click
         ' The dialog opens on prev, the last color chosen. Cancel keeps prev but still resets
         ' ApplyButton to the apply label.
-        Dim couLorEn As System.Drawing.Color = AppFiles.ys(prev)
+        Dim couLorEn As System.Drawing.Color = AppPaths.ConvHexToColor(prev)
         AppFiles.fp.Color = couLorEn
         If AppFiles.fp.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ColorSwatch.BackColor = AppFiles.fp.Color
-            prev = AppFiles.gh(AppFiles.fp.Color)
+            prev = AppPaths.ConvIntToHex(AppFiles.fp.Color)
         End If
         ApplyButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137630419), Launcher.FichierLang, "a) FULLSCREEN NO BORDER")
         ApplyButton.Enabled = True
@@ -647,7 +647,7 @@ Public Class [My_WDP_Metro_background]
             ' wallpaper too.
             tools = True
             AppFiles.fz = CType(Image.FromFile(ofd.FileName), Bitmap)
-            PreviewBox.Image = AppFiles.gh(AppFiles.fz, 400, 200)
+            PreviewBox.Image = UniversalRedimBMP(AppFiles.fz, 400, 200)
             ApplyButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137630419), Launcher.FichierLang, "a) FULLSCREEN NO BORDER")
             ApplyButton.Enabled = True
         End If
@@ -666,15 +666,15 @@ Public Class [My_WDP_Metro_background]
 
 
     Private Sub GradientLabelFour_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientLabelFour.Click
-        Process.Start("http://fr.wallpaper-studio.example")
+        AppPaths.OpenLink("http://fr.wallpaper-studio.example")
     End Sub
 
 
     Private Sub RestoreButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreButton.Click
         If RestoreButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137640157), Launcher.FichierLang, Localizer.jc(137640104)) Then
-            AppFiles.gh(String.Empty)
+            AppPaths.ClearTemp(String.Empty)
             isClose = True
-            AppFiles.gh(AppFiles.fr & Localizer.jc(137640815), "/del_metro", False)
+            AppPaths.RunProcess(AppPaths.DossierWindowsXXX & Localizer.jc(137640815), "/del_metro", False)
             Me.Close()
         Else
             Me.Cursor = Cursors.WaitCursor
@@ -686,7 +686,7 @@ Public Class [My_WDP_Metro_background]
             _ProcessList = Process.GetProcessesByName(Localizer.jc(137632132))
             For _Process_Index As Integer = 0 To UBound(_ProcessList)
                 _ProcessUnique = _ProcessList(_Process_Index)
-                AppFiles.gh(_ProcessUnique.Handle, 1UI)
+                AppPaths.SendMessage(_ProcessUnique.Handle, 1UI)
                 While Not (_ProcessUnique.HasExited)
                     Application.DoEvents()
                 End While
@@ -698,49 +698,49 @@ Public Class [My_WDP_Metro_background]
             If System.IO.File.Exists(AppFiles.fv & ".bak") Then
                 ' Skipped when no .bak exists. For AppFiles.fv that means Apply never ran; for
                 ' AppFiles.ft, Apply never ran with a chosen picture.
-                AppFiles.gh(AppFiles.fv, AppFiles.fv & ".bak", Temp_File, Localizer.jc(137631812))
+                AppPaths.ReplaceFile(AppFiles.fv, AppFiles.fv & ".bak", Temp_File, Localizer.jc(137631812))
             End If
-            If System.IO.File.Exists(AppFiles.fr & Localizer.jc(137628064)) Then
-                AppFiles.gh(AppFiles.fr & Localizer.jc(137631939), Localizer.jc(137631963) & AppFiles.fr & Localizer.jc(137628064), True)
+            If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137628064)) Then
+                AppPaths.RunProcess(AppPaths.DossierWindowsXXX & Localizer.jc(137631939), Localizer.jc(137631963) & AppPaths.DossierWindowsXXX & Localizer.jc(137628064), True)
             End If
-            If System.IO.File.Exists(AppFiles.fr & Localizer.jc(137634453)) Then
-                AppFiles.gh(AppFiles.fr & Localizer.jc(137631939), Localizer.jc(137631963) & AppFiles.fr & Localizer.jc(137634453), True)
+            If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137634453)) Then
+                AppPaths.RunProcess(AppPaths.DossierWindowsXXX & Localizer.jc(137631939), Localizer.jc(137631963) & AppPaths.DossierWindowsXXX & Localizer.jc(137634453), True)
             End If
 
 
             If System.IO.File.Exists(AppFiles.ft & ".bak") Then
-                AppFiles.gh(AppFiles.ft, AppFiles.ft & ".bak", Temp_File, Localizer.jc(137631812))
+                AppPaths.ReplaceFile(AppFiles.ft, AppFiles.ft & ".bak", Temp_File, Localizer.jc(137631812))
             End If
 
             'update
-            Process.Start(AppFiles.fr & Localizer.jc(137627712))
+            Process.Start(AppPaths.DossierWindowsXXX & Localizer.jc(137627712))
             ' After restoring, the button shows the close label, so a second click closes the
             ' form.
             RestoreButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137640157), Launcher.FichierLang, Localizer.jc(137640104))
 
 
             'get the background img path from the sys dir
-            Dim A1 As New ResourceBuilder(New ResourceHandle(Localizer.jc(137640372)), New ResourceHandle(5231UI), CUShort(0))
+            Dim A1 As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), CUShort(0))
             A1.__n2d2daf27506331345f230ddf(AppFiles.ft)
 
             Dim Temp_File_Name As String = Temp_File & Localizer.jc(137640378) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
             System.IO.File.WriteAllBytes(Temp_File_Name, A1.nq)
 
             AppFiles.fz = CType(Image.FromFile(Temp_File_Name), Bitmap)
-            PreviewBox.Image = AppFiles.gh(AppFiles.fz, 400, 200)
+            PreviewBox.Image = UniversalRedimBMP(AppFiles.fz, 400, 200)
 
             'create a temp name
             Dim Temp_Picname As String = Temp_File & Localizer.jc(137633793) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
             System.IO.File.Copy(AppFiles.fv, Temp_Picname)
 
             'get the Background color design 
-            prevcolor = AppFiles.gh(Temp_Picname, 618288, AppFiles.yr("NOT"), 3)
+            prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
 
             prev = prevcolor
-            ColorSwatch.BackColor = AppFiles.ys(prevcolor)
+            ColorSwatch.BackColor = AppPaths.ConvHexToColor(prevcolor)
 
             'get the cal width from down of the image
-            prevcal = CInt(100 - CInt("&H" & AppFiles.gh(Temp_Picname, 618291, AppFiles.yr(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
             prevntrack = prevcal
             BrightnessTrackBar.Value = CInt(prevcal / 1)
             GradientLabelSeven.Text = BrightnessTrackBar.Value.ToString & "%"

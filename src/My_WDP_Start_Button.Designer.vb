@@ -19,24 +19,24 @@ Partial Class My_WDP_Start_Button
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(My_WDP_Start_Button))
-        Dim GradientStops1 As GradientStops = New GradientStops()
-        Dim GradientStops2 As GradientStops = New GradientStops()
-        Dim GradientStops3 As GradientStops = New GradientStops()
-        Dim GradientStops4 As GradientStops = New GradientStops()
-        Dim GradientStops5 As GradientStops = New GradientStops()
-        Dim GradientStops6 As GradientStops = New GradientStops()
+        Dim GradientStops1 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops2 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops3 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops4 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops5 As ColorBlend2 = New ColorBlend2()
+        Dim GradientStops6 As ColorBlend2 = New ColorBlend2()
         Me.AnimationTimer = New System.Windows.Forms.Timer(Me.components)
         Me.ContentPanel = New System.Windows.Forms.Panel()
         Me.ProgressBar = New System.Windows.Forms.ProgressBar()
-        Me.DescriptionLabel = New GlowLabel()
-        Me.FullScreenLabel = New GlowLabel()
+        Me.DescriptionLabel = New GradientLabel()
+        Me.FullScreenLabel = New GradientLabel()
         Me.ExtraFilesCheckBox = New System.Windows.Forms.CheckBox()
-        Me.RestoreButton = New GlowLabel()
-        Me.WebsiteLink = New GlowLabel()
-        Me.ApplyButton = New GlowLabel()
+        Me.RestoreButton = New GradientLabel()
+        Me.WebsiteLink = New GradientLabel()
+        Me.ApplyButton = New GradientLabel()
         Me.PreviewPictureBox = New System.Windows.Forms.PictureBox()
         Me.LogoPictureBox = New System.Windows.Forms.PictureBox()
-        Me.TitleLabel = New GlowLabel()
+        Me.TitleLabel = New GradientLabel()
         Me.ContentPanel.SuspendLayout()
         CType(Me.PreviewPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LogoPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -72,7 +72,7 @@ Partial Class My_WDP_Start_Button
         Me.DescriptionLabel.BackColor = System.Drawing.Color.Transparent
         Me.DescriptionLabel.SetBorderColor(System.Drawing.Color.Transparent)
         Me.DescriptionLabel.SetBorderWidth(1.0!)
-        Me.DescriptionLabel.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.DescriptionLabel.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.DescriptionLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         resources.ApplyResources(Me.DescriptionLabel, "MyWDSB_Desc")
         Me.DescriptionLabel.ForeColor = System.Drawing.Color.FromArgb(0, 64, 64)
@@ -90,7 +90,7 @@ Partial Class My_WDP_Start_Button
         Me.FullScreenLabel.BackColor = System.Drawing.Color.Transparent
         Me.FullScreenLabel.SetBorderColor(System.Drawing.Color.Transparent)
         Me.FullScreenLabel.SetBorderWidth(1.0!)
-        Me.FullScreenLabel.SetFillStyle(GlowLabel.FillStyle.Solid)
+        Me.FullScreenLabel.SetFillStyle(GradientLabel.GradientStyle.Flat)
         Me.FullScreenLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         resources.ApplyResources(Me.FullScreenLabel, "MyWDPSMB_CheckBoxFullSreen_Desc")
         Me.FullScreenLabel.ForeColor = System.Drawing.Color.FromArgb(0, 64, 64)
@@ -117,7 +117,7 @@ Partial Class My_WDP_Start_Button
         Me.RestoreButton.SetBorderColor(System.Drawing.Color.White)
         Me.RestoreButton.SetBorderWidth(2.0!)
         Me.RestoreButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.RestoreButton.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.RestoreButton.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.RestoreButton.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
         resources.ApplyResources(Me.RestoreButton, "MyWDSB_Restore")
         Me.RestoreButton.ForeColor = System.Drawing.Color.MediumBlue
@@ -137,7 +137,7 @@ Partial Class My_WDP_Start_Button
         Me.WebsiteLink.SetBorderColor(System.Drawing.Color.Transparent)
         Me.WebsiteLink.SetBorderWidth(1.0!)
         resources.ApplyResources(Me.WebsiteLink, "GLabel4")
-        Me.WebsiteLink.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.WebsiteLink.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.WebsiteLink.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
         Me.WebsiteLink.ForeColor = System.Drawing.Color.MediumBlue
         GradientStops4.SetColors(New System.Drawing.Color() {System.Drawing.Color.FromArgb(0, 128, 128), System.Drawing.Color.FromArgb(255, 0, 0), System.Drawing.Color.FromArgb(0, 128, 128)})
@@ -158,7 +158,7 @@ Partial Class My_WDP_Start_Button
         Me.ApplyButton.SetBorderWidth(2.0!)
         Me.ApplyButton.Cursor = System.Windows.Forms.Cursors.Hand
         resources.ApplyResources(Me.ApplyButton, "MyWDSB_Apply")
-        Me.ApplyButton.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.ApplyButton.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.ApplyButton.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
         Me.ApplyButton.ForeColor = System.Drawing.Color.MediumBlue
         GradientStops5.SetColors(New System.Drawing.Color() {System.Drawing.Color.FromArgb(128, 0, 0), System.Drawing.Color.FromArgb(0, 128, 0), System.Drawing.Color.Navy})
@@ -195,7 +195,7 @@ Partial Class My_WDP_Start_Button
         Me.TitleLabel.SetBorderColor(System.Drawing.Color.Transparent)
         Me.TitleLabel.SetBorderWidth(1.0!)
         resources.ApplyResources(Me.TitleLabel, "GLabel1")
-        Me.TitleLabel.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.TitleLabel.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.TitleLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
         Me.TitleLabel.ForeColor = System.Drawing.Color.MediumBlue
         GradientStops6.SetColors(New System.Drawing.Color() {System.Drawing.Color.FromArgb(0, 128, 128), System.Drawing.Color.FromArgb(255, 0, 0), System.Drawing.Color.FromArgb(0, 128, 128)})
@@ -227,14 +227,14 @@ Partial Class My_WDP_Start_Button
 
     Friend WithEvents LogoPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents PreviewPictureBox As System.Windows.Forms.PictureBox
-    Friend WithEvents TitleLabel As GlowLabel
-    Friend WithEvents DescriptionLabel As GlowLabel
-    Friend WithEvents ApplyButton As GlowLabel
+    Friend WithEvents TitleLabel As GradientLabel
+    Friend WithEvents DescriptionLabel As GradientLabel
+    Friend WithEvents ApplyButton As GradientLabel
     Friend WithEvents AnimationTimer As System.Windows.Forms.Timer
-    Friend WithEvents WebsiteLink As GlowLabel
+    Friend WithEvents WebsiteLink As GradientLabel
     Friend WithEvents ContentPanel As System.Windows.Forms.Panel
-    Friend WithEvents RestoreButton As GlowLabel
-    Friend WithEvents FullScreenLabel As GlowLabel
+    Friend WithEvents RestoreButton As GradientLabel
+    Friend WithEvents FullScreenLabel As GradientLabel
     Friend WithEvents ExtraFilesCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents ProgressBar As System.Windows.Forms.ProgressBar
 End Class

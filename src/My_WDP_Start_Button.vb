@@ -4,8 +4,12 @@ Public Class My_WDP_Start_Button
     ''' temp directory.
     ''' </summary>
     Private ReadOnly TempFolder As String = My.Computer.FileSystem.SpecialDirectories.Temp + "\Temp_Button_WDP_Custom"
+    ''' <summary>The three-frame strip shown in the preview, and the one shown large.</summary>
+    Private ClassHacksAndDesignBMP As Bitmap
+    Private ClassAnimHacksAndDesignBMP As Bitmap
+    Private DesignCompteur As Integer = 0
     Private Sub My_WDP_Start_Button_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        CDANSLETXT("")
+        ClearTemp("")
     End Sub
     Private Sub My_WDP_Start_Button_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The saved copies in DossierSauvegarde are used only when all three files exist there. If
@@ -20,24 +24,24 @@ Public Class My_WDP_Start_Button
                 Me.Close()
             End If
         End If
-        SpeedlyAnimatedInit(ProgressBar)
-        SpeedlyAnimatedInit(ExtraFilesCheckBox)
+        PB_mGradientProgressBar(ProgressBar)
+        PB_mGradientProgressBar(ExtraFilesCheckBox)
         ' Margins of -1 on every side extend the glass frame over the whole client area. This runs
         ' only when DWM is available.
-        If DwmNative.OSHASDWMCAPABILITY() = True Then
-            DwmNative.DwmExtendFrameIntoClientArea(Me.Handle, New DwmNative.DwmMargins(-1, -1, -1, -1))
+        If AeroGlass.HasGlass() = True Then
+            AeroGlass.EnableAero(Me.Handle, New AeroGlass.DwmMargins(-1, -1, -1, -1))
         End If
-        CDANSLETXT("")
+        ClearTemp("")
         ' The same load sequence runs again in RestoreButton_Click after the restore, so both need
         ' to stay in step.
         Dim NOUVELLEDIRHACK As String = UniversalHackFile(FichierCC3, CStr(6808), TempFolder, False)
-        ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(NOUVELLEDIRHACK), 106, 318), Bitmap)
-        ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(UniversalHackFile(NOUVELLEDIRHACK, TempFolder)), 106, 318), Bitmap)
+        ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(NOUVELLEDIRHACK)), 106, 318), Bitmap)
+        ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(NOUVELLEDIRHACK, TempFolder))), 106, 318), Bitmap)
         ' The preview starts on the third frame, which sits at y = 212 (2 × 106).
         PreviewPictureBox.Image = CType(UniversalRedimBMP(ClassHacksAndDesignBMP, 0, 212, 106, 318), Image)
         AnimationTimer.Enabled = True
         LogoPictureBox.Image = ClassAnimHacksAndDesignBMP
-        My.Forms.MainPage.Close()
+        My.Forms.Launcher.Close()
     End Sub
     ''' <summary>
     ''' With a 450 ms interval, one full three-frame cycle takes about 1.35 s. Any exception is
@@ -76,7 +80,7 @@ Public Class My_WDP_Start_Button
         procArray = Process.GetProcessesByName("WDSB.exe")
         Dim proc As Process
         For Each proc In procArray
-            FermerFenetreClass(proc.Handle, 1UI)
+            SendMessage(proc.Handle, 1UI)
             While proc.HasExited = False
                 Application.DoEvents()
             End While
@@ -129,22 +133,22 @@ Public Class My_WDP_Start_Button
                 ' The full animated strip is 106x318: three 106x106 frames stacked vertically.
                 ' Every smaller size below keeps that 1:3 shape (81x243, 66x198, 54x162), so each
                 ' still holds three square frames.
-                ClassAnimHacksAndDesignBMP.Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                ClassAnimHacksAndDesignBMP.Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 106, 318)
                 Vignette = New ThumbnailFile(Tempfilename)
                 ' The thumbnail's MD5 is registered first. The handle and target file pairs that
                 ' follow are added after it, so keep this order when adding a size.
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6808UI))
+                .AjouterPositions(New ResourceId(6808UI))
                 ' With the box unchecked, this size goes only into the copy of FichierCC3. With it
                 ' checked, the same image also goes to three handles in the copy of FichierMain.
                 .AjouterDeltaFile(DestFilePath)
                 If ExtraFilesCheckBox.Checked = True Then
-                    .AjouterPositions(New ResourceHandle(6804UI))
+                    .AjouterPositions(New ResourceId(6804UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6808UI))
+                    .AjouterPositions(New ResourceId(6808UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6812UI))
+                    .AjouterPositions(New ResourceId(6812UI))
                     .AjouterDeltaFile(RustineFilePath)
                 End If
             Catch ex As Exception
@@ -154,18 +158,18 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 81, 243).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 81, 243).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 81, 243)
                 Vignette = New ThumbnailFile(Tempfilename)
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6807UI))
+                .AjouterPositions(New ResourceId(6807UI))
                 .AjouterDeltaFile(DestFilePath)
                 If ExtraFilesCheckBox.Checked = True Then
-                    .AjouterPositions(New ResourceHandle(6803UI))
+                    .AjouterPositions(New ResourceId(6803UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6807UI))
+                    .AjouterPositions(New ResourceId(6807UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6811UI))
+                    .AjouterPositions(New ResourceId(6811UI))
                     .AjouterDeltaFile(RustineFilePath)
                 End If
             Catch ex As Exception
@@ -175,18 +179,18 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 66, 198).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 66, 198).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 66, 198)
                 Vignette = New ThumbnailFile(Tempfilename)
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6806UI))
+                .AjouterPositions(New ResourceId(6806UI))
                 .AjouterDeltaFile(DestFilePath)
                 If ExtraFilesCheckBox.Checked = True Then
-                    .AjouterPositions(New ResourceHandle(6802UI))
+                    .AjouterPositions(New ResourceId(6802UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6806UI))
+                    .AjouterPositions(New ResourceId(6806UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6810UI))
+                    .AjouterPositions(New ResourceId(6810UI))
                     .AjouterDeltaFile(RustineFilePath)
                 End If
             Catch ex As Exception
@@ -196,18 +200,18 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 54, 162).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 54, 162).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 54, 162)
                 Vignette = New ThumbnailFile(Tempfilename)
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6805UI))
+                .AjouterPositions(New ResourceId(6805UI))
                 .AjouterDeltaFile(DestFilePath)
                 If ExtraFilesCheckBox.Checked = True Then
-                    .AjouterPositions(New ResourceHandle(6801UI))
+                    .AjouterPositions(New ResourceId(6801UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6805UI))
+                    .AjouterPositions(New ResourceId(6805UI))
                     .AjouterDeltaFile(RustineFilePath)
-                    .AjouterPositions(New ResourceHandle(6809UI))
+                    .AjouterPositions(New ResourceId(6809UI))
                     .AjouterDeltaFile(RustineFilePath)
                 End If
             Catch ex As Exception
@@ -220,13 +224,13 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image)).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 106, 318)
                 Vignette = New ThumbnailFile(Tempfilename)
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6812UI))
+                .AjouterPositions(New ResourceId(6812UI))
                 .AjouterDeltaFile(DestFilePath)
-                .AjouterPositions(New ResourceHandle(6804UI))
+                .AjouterPositions(New ResourceId(6804UI))
                 .AjouterDeltaFile(DestFilePath)
             Catch ex As Exception
             End Try
@@ -235,13 +239,13 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 81, 243)).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 81, 243)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 81, 243)
                 Vignette = New ThumbnailFile(Tempfilename)
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6811UI))
+                .AjouterPositions(New ResourceId(6811UI))
                 .AjouterDeltaFile(DestFilePath)
-                .AjouterPositions(New ResourceHandle(6803UI))
+                .AjouterPositions(New ResourceId(6803UI))
                 .AjouterDeltaFile(DestFilePath)
             Catch ex As Exception
             End Try
@@ -250,13 +254,13 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 66, 198)).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 66, 198)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 66, 198)
                 Vignette = New ThumbnailFile(Tempfilename)
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6810UI))
+                .AjouterPositions(New ResourceId(6810UI))
                 .AjouterDeltaFile(DestFilePath)
-                .AjouterPositions(New ResourceHandle(6802UI))
+                .AjouterPositions(New ResourceId(6802UI))
                 .AjouterDeltaFile(DestFilePath)
             Catch ex As Exception
             End Try
@@ -265,13 +269,13 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 54, 162)).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 54, 162)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 54, 162)
                 Vignette = New ThumbnailFile(Tempfilename)
                 .AjouterCorrectifXDelta(Vignette.GetMD5)
-                .AjouterPositions(New ResourceHandle(6809UI))
+                .AjouterPositions(New ResourceId(6809UI))
                 .AjouterDeltaFile(DestFilePath)
-                .AjouterPositions(New ResourceHandle(6801UI))
+                .AjouterPositions(New ResourceId(6801UI))
                 .AjouterDeltaFile(DestFilePath)
             Catch ex As Exception
             End Try
@@ -280,30 +284,18 @@ Public Class My_WDP_Start_Button
             Dim tempbmp As Image = UniversalRedimBMP(ClassAnimHacksAndDesignBMP, 20, 20, 66, 66)
             ' This builder feeds the copy of FichierBack. Unlike the block above, it takes the raw
             ' PNG bytes rather than a thumbnail hash.
-            Dim CorrectifOuvertureMenu As New ResourceBuilder(New ResourceHandle(""), New ResourceHandle(7214UI), 0)
+            Dim CorrectifOuvertureMenu As New ResourceBuilder(New ResourceId(""), New ResourceId(7214UI), 0)
             Try
                 ProgressBar.Value = ProgressBar.Value + 1
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
-                UniversalRedimBMP(CType(tempbmp, Image), 28, 28).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(tempbmp, Image), 28, 28).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 CorrectifOuvertureMenu.AjouterDeltaBytes(IO.File.ReadAllBytes(OutGoingTemp))
                 ' Each size goes to a pair of handles 40 apart, for example 7214 and 7254 for
                 ' 28x28, and 7219 and 7259 for 38x38.
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7214UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7214UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7254UI))
-                CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
-            Catch ex As Exception
-            End Try
-            Try
-                ProgressBar.Value = ProgressBar.Value + 1
-                Application.DoEvents()
-                OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
-                UniversalRedimBMP(CType(tempbmp, Image), 38, 38).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
-                CorrectifOuvertureMenu.AjouterDeltaBytes(IO.File.ReadAllBytes(OutGoingTemp))
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7219UI))
-                CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7259UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7254UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
             Catch ex As Exception
             End Try
@@ -311,11 +303,23 @@ Public Class My_WDP_Start_Button
                 ProgressBar.Value = ProgressBar.Value + 1
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
-                UniversalRedimBMP(CType(tempbmp, Image), 44, 44).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(tempbmp, Image), 38, 38).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 CorrectifOuvertureMenu.AjouterDeltaBytes(IO.File.ReadAllBytes(OutGoingTemp))
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7224UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7219UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7264UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7259UI))
+                CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
+            Catch ex As Exception
+            End Try
+            Try
+                ProgressBar.Value = ProgressBar.Value + 1
+                Application.DoEvents()
+                OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
+                UniversalRedimBMP(CType(tempbmp, Image), 44, 44).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
+                CorrectifOuvertureMenu.AjouterDeltaBytes(IO.File.ReadAllBytes(OutGoingTemp))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7224UI))
+                CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7264UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
             Catch ex As Exception
             End Try
@@ -324,11 +328,11 @@ Public Class My_WDP_Start_Button
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 ' This size is 61x62, one pixel taller than wide, unlike the other square sizes.
-                UniversalRedimBMP(CType(tempbmp, Image), 61, 62).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(tempbmp, Image), 61, 62).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 CorrectifOuvertureMenu.AjouterDeltaBytes(IO.File.ReadAllBytes(OutGoingTemp))
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7229UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7229UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7269UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7269UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
             Catch ex As Exception
             End Try
@@ -336,11 +340,11 @@ Public Class My_WDP_Start_Button
                 ProgressBar.Value = ProgressBar.Value + 1
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
-                UniversalRedimBMP(CType(tempbmp, Image), 79, 79).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(tempbmp, Image), 79, 79).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 CorrectifOuvertureMenu.AjouterDeltaBytes(IO.File.ReadAllBytes(OutGoingTemp))
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7235UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7235UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7275UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7275UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
             Catch ex As Exception
             End Try
@@ -348,26 +352,26 @@ Public Class My_WDP_Start_Button
                 ProgressBar.Value = ProgressBar.Value + 1
                 Application.DoEvents()
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
-                UniversalRedimBMP(CType(tempbmp, Image), 49, 49).Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                UniversalRedimBMP(CType(tempbmp, Image), 49, 49).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 CorrectifOuvertureMenu.AjouterDeltaBytes(IO.File.ReadAllBytes(OutGoingTemp))
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7240UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7240UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
-                CorrectifOuvertureMenu.AjouterPositions(New ResourceHandle(7280UI))
+                CorrectifOuvertureMenu.AjouterPositions(New ResourceId(7280UI))
                 CorrectifOuvertureMenu.AjouterDeltaFile(RustineFilePathCC3)
             Catch ex As Exception
             End Try
             ' Each patched temp copy is applied onto its target file, with ".bak" passed along.
             ' The order is FichierCC3, then FichierMain only when checked, then FichierBack.
             FileCleaner.PatchFichier(DestFilePath)
-            ExecuterRustine(FichierCC3, DestFilePath, TempFolder, ".bak")
+            ReplaceFile(FichierCC3, DestFilePath, TempFolder, ".bak")
             If ExtraFilesCheckBox.Checked = True Then
                 FileCleaner.PatchFichier(RustineFilePath)
-                ExecuterRustine(FichierMain, RustineFilePath, TempFolder, ".bak")
+                ReplaceFile(FichierMain, RustineFilePath, TempFolder, ".bak")
             End If
             FileCleaner.PatchFichier(RustineFilePathCC3)
-            ExecuterRustine(FichierBack, RustineFilePathCC3, TempFolder, ".bak")
+            ReplaceFile(FichierBack, RustineFilePathCC3, TempFolder, ".bak")
         End With
-        CDANSLETXT("")
+        ClearTemp("")
         ' WDSMain.exe is started from DossierRacine again once all three targets have been
         ' patched.
         Process.Start(DossierRacine & "\WDSMain.exe")
@@ -397,13 +401,13 @@ Public Class My_WDP_Start_Button
                 g.DrawImage(ClassAnimHacksAndDesignBMP, 0, 0, 106, 318)
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Dim Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                bmp.Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                bmp.Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 106, 318)
-                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(Tempfilename), 106, 318), Bitmap)
+                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(Tempfilename)), 106, 318), Bitmap)
             Else
                 ' Any other format goes through UniversalHackFile first for the animated image,
                 ' while the plain image is loaded straight from the chosen file.
-                ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(UniversalHackFile(FileBrowser.FileName, TempFolder)), 106, 318), Bitmap)
+                ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(FileBrowser.FileName, TempFolder))), 106, 318), Bitmap)
                 ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(FileBrowser.FileName), 106, 318), Bitmap)
             End If
             AnimationTimer.Enabled = True
@@ -414,7 +418,7 @@ Public Class My_WDP_Start_Button
         End If
     End Sub
     Private Sub WebsiteLink_Click(sender As Object, e As EventArgs) Handles WebsiteLink.Click
-        Process.Start("http://www.themes.example/wdc-theme-installation/comment-les-creer/")
+        AppPaths.OpenLink("http://www.themes.example/wdc-theme-installation/comment-les-creer/")
     End Sub
     ''' <summary>
     ''' This picks a single 66x66 picture and builds the three-frame 106x318 strip from it.
@@ -434,11 +438,11 @@ Public Class My_WDP_Start_Button
                 g.DrawImage(ClassAnimHacksAndDesignBMP, 0, 0, 66, 66)
                 OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
                 Dim Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
-                bmp.Save(OutGoingTemp, System.Drawing.Imaging.ImageFormat.Png)
+                bmp.Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 66, 66)
-                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(Tempfilename), 66, 66), Bitmap)
+                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(Tempfilename)), 66, 66), Bitmap)
             Else
-                ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(UniversalHackFile(FileBrowser.FileName, TempFolder)), 66, 66), Bitmap)
+                ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(FileBrowser.FileName, TempFolder))), 66, 66), Bitmap)
                 ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(FileBrowser.FileName), 66, 66), Bitmap)
             End If
             ' The canvas is transparent 32bpp premultiplied ARGB at 96 dpi. It matches the 106x318
@@ -457,8 +461,8 @@ Public Class My_WDP_Start_Button
                 End Using
             End Using
             Dim TempTotal = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
-            bmpTemp.Save(TempTotal, System.Drawing.Imaging.ImageFormat.Png)
-            Dim img As Image = CType(Image.FromFile(TempTotal).Clone, Image)
+            bmpTemp.Save(GdiPath(TempTotal), System.Drawing.Imaging.ImageFormat.Png)
+            Dim img As Image = CType(Image.FromFile(GdiPath(TempTotal)).Clone, Image)
             Dim g1 As Graphics = Graphics.FromImage(img)
             g1.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             g1.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
@@ -472,11 +476,11 @@ Public Class My_WDP_Start_Button
             g1.Dispose()
             ' The composed strip is saved under the canvas name with an extra ".png". It then goes
             ' through a BMP copy, so the preview and logo images both come from files.
-            img.Save(TempTotal & ".png", System.Drawing.Imaging.ImageFormat.Png)
+            img.Save(GdiPath(TempTotal & ".png"), System.Drawing.Imaging.ImageFormat.Png)
             Dim TempTotal2 As String = TempFolder & "\" & "Temp18" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
             UniversalRedimBMP(TempTotal & ".png", TempTotal2, 106, 318)
-            ClassHacksAndDesignBMP = CType(Image.FromFile(TempTotal2), Bitmap)
-            ClassAnimHacksAndDesignBMP = CType(Image.FromFile(TempTotal & ".png"), Bitmap)
+            ClassHacksAndDesignBMP = CType(Image.FromFile(GdiPath(TempTotal2)), Bitmap)
+            ClassAnimHacksAndDesignBMP = CType(Image.FromFile(GdiPath(TempTotal & ".png")), Bitmap)
             AnimationTimer.Enabled = True
             LogoPictureBox.Image = ClassAnimHacksAndDesignBMP
             ApplyButton.Enabled = True
@@ -493,7 +497,7 @@ Public Class My_WDP_Start_Button
         procArray = Process.GetProcessesByName("WDSB.exe")
         Dim proc As Process
         For Each proc In procArray
-            FermerFenetreClass(proc.Handle, 1UI)
+            SendMessage(proc.Handle, 1UI)
             While proc.HasExited = False
                 Application.DoEvents()
             End While
@@ -503,13 +507,13 @@ Public Class My_WDP_Start_Button
         ' the files change.
         If IO.File.Exists(DossierRacine & "\WDSBeta.exe.bak") Then FileDelete(DossierRacine & "", "" & DossierRacine & "\WDSBeta.exe.bak", True)
         If IO.File.Exists(DossierRacine & "\WDSMain.exe.bak") Then FileDelete(DossierRacine & "", "" & DossierRacine & "\WDSMain.exe.bak", True)
-        If IO.File.Exists(FichierCC3 & ".bak") Then ExecuterRustine(FichierCC3, FichierCC3 & ".bak", TempFolder, ".bak")
+        If IO.File.Exists(FichierCC3 & ".bak") Then ReplaceFile(FichierCC3, FichierCC3 & ".bak", TempFolder, ".bak")
         ' WDSMain.exe is started again before the preview reloads from the restored FichierCC3.
         Process.Start(DossierRacine & "\WDSMain.exe")
 
         Dim NOUVELLEDIRHACK As String = UniversalHackFile(FichierCC3, CStr(6808), TempFolder, False)
-        ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(NOUVELLEDIRHACK), 106, 318), Bitmap)
-        ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(UniversalHackFile(NOUVELLEDIRHACK, TempFolder)), 106, 318), Bitmap)
+        ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(NOUVELLEDIRHACK)), 106, 318), Bitmap)
+        ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(NOUVELLEDIRHACK, TempFolder))), 106, 318), Bitmap)
         PreviewPictureBox.Image = CType(UniversalRedimBMP(ClassHacksAndDesignBMP, 0, 212, 106, 318), Image)
         AnimationTimer.Enabled = True
         LogoPictureBox.Image = ClassAnimHacksAndDesignBMP

@@ -22,24 +22,24 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim GradientStops1 As GradientStops = New GradientStops
-        Dim GradientStops2 As GradientStops = New GradientStops
-        Dim GradientStops3 As GradientStops = New GradientStops
-        Dim GradientStops4 As GradientStops = New GradientStops
-        Dim GradientStops5 As GradientStops = New GradientStops
-        Dim GradientStops6 As GradientStops = New GradientStops
-        Me.GLabel1 = New GlowLabel
+        Dim GradientStops1 As ColorBlend2 = New ColorBlend2
+        Dim GradientStops2 As ColorBlend2 = New ColorBlend2
+        Dim GradientStops3 As ColorBlend2 = New ColorBlend2
+        Dim GradientStops4 As ColorBlend2 = New ColorBlend2
+        Dim GradientStops5 As ColorBlend2 = New ColorBlend2
+        Dim GradientStops6 As ColorBlend2 = New ColorBlend2
+        Me.GLabel1 = New GradientLabel
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.MyWDSMB_ColorBoxDesc = New GlowLabel
+        Me.MyWDSMB_ColorBoxDesc = New GradientLabel
         Me.ColorSwatchPicture = New System.Windows.Forms.PictureBox
         Me.UploadPanel = New System.Windows.Forms.Panel
-        Me.NameLabel = New GlowLabel
-        Me.KeyLabel = New GlowLabel
-        Me.DescriptionLabel = New GlowLabel
+        Me.NameLabel = New GradientLabel
+        Me.KeyLabel = New GradientLabel
+        Me.DescriptionLabel = New GradientLabel
         Me.DescriptionTextBox = New System.Windows.Forms.TextBox
         Me.KeyTextBox = New System.Windows.Forms.TextBox
         Me.NameTextBox = New System.Windows.Forms.TextBox
-        Me.ApplyButton = New GlowLabel
+        Me.ApplyButton = New GradientLabel
         Me.ProgressBar = New System.Windows.Forms.ProgressBar
         Me.ImagePicture = New System.Windows.Forms.PictureBox
         Me.Panel1.SuspendLayout()
@@ -53,7 +53,7 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
         Me.GLabel1.BackColor = System.Drawing.Color.Transparent
         Me.GLabel1.SetBorderColor(System.Drawing.Color.Transparent)
         Me.GLabel1.SetBorderWidth(1.0!)
-        Me.GLabel1.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.GLabel1.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.GLabel1.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
         Me.GLabel1.Font = New System.Drawing.Font("Book Antiqua", 25.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle))
         Me.GLabel1.ForeColor = System.Drawing.Color.MediumBlue
@@ -89,7 +89,7 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
         Me.MyWDSMB_ColorBoxDesc.BackColor = System.Drawing.Color.Transparent
         Me.MyWDSMB_ColorBoxDesc.SetBorderColor(System.Drawing.Color.Transparent)
         Me.MyWDSMB_ColorBoxDesc.SetBorderWidth(1.0!)
-        Me.MyWDSMB_ColorBoxDesc.SetFillStyle(GlowLabel.FillStyle.Normal)
+        Me.MyWDSMB_ColorBoxDesc.SetFillStyle(GradientLabel.GradientStyle.Plain)
         Me.MyWDSMB_ColorBoxDesc.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.MyWDSMB_ColorBoxDesc.Font = New System.Drawing.Font("Portable User Interface", 12.0!, System.Drawing.FontStyle.Italic)
         Me.MyWDSMB_ColorBoxDesc.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -144,7 +144,7 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
         Me.NameLabel.BackColor = System.Drawing.Color.Transparent
         Me.NameLabel.SetBorderColor(System.Drawing.Color.Transparent)
         Me.NameLabel.SetBorderWidth(1.0!)
-        Me.NameLabel.SetFillStyle(GlowLabel.FillStyle.Normal)
+        Me.NameLabel.SetFillStyle(GradientLabel.GradientStyle.Plain)
         Me.NameLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.NameLabel.Font = New System.Drawing.Font("Portable User Interface", 12.0!, System.Drawing.FontStyle.Italic)
         Me.NameLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -168,7 +168,7 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
         Me.KeyLabel.BackColor = System.Drawing.Color.Transparent
         Me.KeyLabel.SetBorderColor(System.Drawing.Color.Transparent)
         Me.KeyLabel.SetBorderWidth(1.0!)
-        Me.KeyLabel.SetFillStyle(GlowLabel.FillStyle.Normal)
+        Me.KeyLabel.SetFillStyle(GradientLabel.GradientStyle.Plain)
         Me.KeyLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.KeyLabel.Font = New System.Drawing.Font("Portable User Interface", 12.0!, System.Drawing.FontStyle.Italic)
         Me.KeyLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -192,7 +192,7 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
         Me.DescriptionLabel.BackColor = System.Drawing.Color.Transparent
         Me.DescriptionLabel.SetBorderColor(System.Drawing.Color.Transparent)
         Me.DescriptionLabel.SetBorderWidth(1.0!)
-        Me.DescriptionLabel.SetFillStyle(GlowLabel.FillStyle.Normal)
+        Me.DescriptionLabel.SetFillStyle(GradientLabel.GradientStyle.Plain)
         Me.DescriptionLabel.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         Me.DescriptionLabel.Font = New System.Drawing.Font("Portable User Interface", 12.0!, System.Drawing.FontStyle.Italic)
         Me.DescriptionLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
@@ -243,7 +243,7 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
         Me.ApplyButton.SetBorderColor(System.Drawing.Color.White)
         Me.ApplyButton.SetBorderWidth(2.0!)
         Me.ApplyButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ApplyButton.SetFillStyle(GlowLabel.FillStyle.Gradient)
+        Me.ApplyButton.SetFillStyle(GradientLabel.GradientStyle.Gradient)
         Me.ApplyButton.SetGradientMode(System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
         Me.ApplyButton.Font = New System.Drawing.Font("Book Antiqua", 11.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle))
         Me.ApplyButton.ForeColor = System.Drawing.Color.MediumBlue
@@ -302,18 +302,18 @@ Partial Class ZensaNorMetroColorSet_Share_Upload
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents GLabel1 As GlowLabel
+    Friend WithEvents GLabel1 As GradientLabel
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents UploadPanel As System.Windows.Forms.Panel
     Friend WithEvents NameTextBox As System.Windows.Forms.TextBox
     Friend WithEvents KeyTextBox As System.Windows.Forms.TextBox
     Friend WithEvents DescriptionTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents DescriptionLabel As GlowLabel
-    Friend WithEvents KeyLabel As GlowLabel
-    Friend WithEvents NameLabel As GlowLabel
+    Friend WithEvents DescriptionLabel As GradientLabel
+    Friend WithEvents KeyLabel As GradientLabel
+    Friend WithEvents NameLabel As GradientLabel
     Friend WithEvents ColorSwatchPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents MyWDSMB_ColorBoxDesc As GlowLabel
-    Friend WithEvents ApplyButton As GlowLabel
+    Friend WithEvents MyWDSMB_ColorBoxDesc As GradientLabel
+    Friend WithEvents ApplyButton As GradientLabel
     Friend WithEvents ProgressBar As System.Windows.Forms.ProgressBar
     Friend WithEvents ImagePicture As System.Windows.Forms.PictureBox
 End Class

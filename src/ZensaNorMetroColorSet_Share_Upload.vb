@@ -13,17 +13,24 @@ Public Class ZensaNorMetroColorSet_Share_Upload
 
     End Sub
 
-    Private Sub Upload_Cusmm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ''' <summary>A click on the picture or on its label picks the image that is uploaded with the colour set.</summary>
+    Private Sub ImagePicture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImagePicture.Click, MyWDSMB_ColorBoxDesc.Click
+        Dim FileBrowser As New OpenFileDialog()
+        FileBrowser.Filter = "Images (*.png;*.bmp;*.jpg)|*.png;*.bmp;*.jpg"
+        If FileBrowser.ShowDialog() = System.Windows.Forms.DialogResult.OK Then ImagePicture.Image = Image.FromFile(FileBrowser.FileName)
+    End Sub
+
+    Private Sub Upload_Cusmm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
 
         ProgressBar.Maximum = 100
         ProgressBar.Value = 0
 
         'XML PROCCESS
-        If File.Exists(MyModding.MyForm1Settings.XMLTemp + "XML_CusMgr_for_WDP.xml") Then
-            File.Delete(MyModding.MyForm1Settings.XMLTemp + "XML_CusMgr_for_WDP.xml")
+        If File.Exists(My.Forms.My_WDP_Metro_ColorSet.XMLTemp + "XML_CusMgr_for_WDP.xml") Then
+            File.Delete(My.Forms.My_WDP_Metro_ColorSet.XMLTemp + "XML_CusMgr_for_WDP.xml")
         End If
 
-        Dim XMLWrite As New StreamWriter(MyModding.MyForm1Settings.XMLTemp + "XML_CusMgr_for_WDP.xml")
+        Dim XMLWrite As New StreamWriter(My.Forms.My_WDP_Metro_ColorSet.XMLTemp + "XML_CusMgr_for_WDP.xml")
 
         '===CREATE XML
         XMLWrite.WriteLine("<?xml version=""1.0"" encoding=""utf-8"" standalone=""yes""?>")
@@ -45,7 +52,7 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         Dim Month As String
         Dim sheet As System.Xml.XmlDocument = New XmlDocument()
         sheet.XmlResolver = Nothing
-        sheet.Load(MyModding.MyForm1Settings.XMLTemp + "XML_CusMgr_for_WDP.xml")
+        sheet.Load(My.Forms.My_WDP_Metro_ColorSet.XMLTemp + "XML_CusMgr_for_WDP.xml")
 
         xmlElement = sheet.CreateElement("ColorSet")
         xmlElement2 = sheet.CreateElement("Title")
@@ -74,13 +81,13 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         '===ENCODE ICON START===
         Dim dum3 As New MemoryStream
         ImagePicture.Image.Save(dum3, System.Drawing.Imaging.ImageFormat.Png)
-        xmlElement4.InnerText = Convert.ToBase64String(dum3.GetBuffer(), System.Base64FormattingOptions.InsertLineBreaks)
+        xmlElement4.InnerText = Convert.ToBase64String(dum3.ToArray(), System.Base64FormattingOptions.InsertLineBreaks)
         dum3.Close()
         dum3.Dispose()
         '===ENCODED IMAGE DONE===
         xmlElement.AppendChild(xmlElement4)
         sheet.DocumentElement.InsertBefore(xmlElement, sheet.DocumentElement.LastChild)
-        sheet.Save(MyModding.MyForm1Settings.XMLTemp + "XML_CusMgr_for_WDP.xml")
+        sheet.Save(My.Forms.My_WDP_Metro_ColorSet.XMLTemp + "XML_CusMgr_for_WDP.xml")
 
         sheet = Nothing
         xmlElement = Nothing
@@ -89,7 +96,8 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         '=== END OF XML ====
         'XML UPLOAD METHOD
         Try
-            FtpFileUploader1(MyModding.MyForm1Settings.XMLTemp + "XML_CusMgr_for_WDP.xml", "ftp://files.example:21/forumku/_Sharing_Area/LiVE_Databases/MetroColor_Pack_Share/_Pack/Color_For_" & ToRemoteFileName(NameTextBox.Text) & ".xml", "uploader@files.example", "<FTP_PASSWORD>")
+            ' The server is the code's own unless the WDP_SHARE_FTP setting (environment) names another.
+            FtpFileUploader1(My.Forms.My_WDP_Metro_ColorSet.XMLTemp + "XML_CusMgr_for_WDP.xml", If(Environment.GetEnvironmentVariable("WDP_SHARE_FTP"), "ftp://files.example:21") & "/forumku/_Sharing_Area/LiVE_Databases/MetroColor_Pack_Share/_Pack/Color_For_" & ToRemoteFileName(NameTextBox.Text) & ".xml", "uploader@files.example", "<FTP_PASSWORD>")
             Threading.Thread.Sleep(1000)
             Application.DoEvents()
 
