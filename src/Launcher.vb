@@ -294,7 +294,7 @@ Public Class Launcher
             Try
                 ' Any failure in this block skips the deletes that follow it. The batch file and
                 ' the file delete below run regardless.
-                My.Computer.Registry.ClassesRoot.DeleteSubKey("CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}", False)
+                My.Computer.Registry.ClassesRoot.DeleteSubKeyTree("CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}", False)
                 My.Computer.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Classes\Folder\shellex\ContextMenuHandlers\StartMenuSwitcher")
                 My.Computer.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Classes\Folder\shellex\PropertySheetHandlers\StartMenuSwitcher")
                 My.Computer.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\SharedTaskScheduler")
