@@ -53,15 +53,9 @@ Public Module Act
         Return path.Replace("\"c, "/"c).Replace("//", "/")
     End Function
 
-    ''' <summary>A PE file's string table (id TAB text lines), read with python3-pefile, not with the program's reader.</summary>
-    Public Function PeStrings(ByVal file As String) As String
-        Return Host.Run("/usr/bin/python3", "-c ""import pefile,sys" & vbLf &
-            "pe=pefile.PE(sys.argv[1])" & vbLf &
-            "for t in [t for t in pe.DIRECTORY_ENTRY_RESOURCE.entries if t.id==6]:" & vbLf &
-            " for n in t.directory.entries:" & vbLf &
-            "  e=n.directory.entries[0].data.struct; d=pe.get_data(e.OffsetToData,e.Size); o=0" & vbLf &
-            "  for i in range(16):" & vbLf &
-            "   k=int.from_bytes(d[o:o+2],'little'); print('%d\t%s'%((n.id-1)*16+i,d[o+2:o+2+2*k].decode('utf-16-le'))); o+=2+2*k"" """ & Unix(file) & """")
+    ''' <summary>A PE file's resources as tests/peread.py lists them with python3-pefile, not with the program's reader.</summary>
+    Public Function PeRead(ByVal file As String) As String
+        Return Host.Run("/usr/bin/python3", """" & Path.Combine(Stubs(), "..", "tests", "peread.py") & """ """ & Unix(file) & """")
     End Function
 End Module
 
@@ -74,4 +68,46 @@ Partial Public Module HostLog
         Next
         Return Host.Log()
     End Function
+End Module
+
+''' <summary>Answers the dialogs the program opens (Mono's own dialog forms), from within their modal loop.</summary>
+Public Module Dialogs
+    Public Function Descendants(ByVal parent As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each c As Control In parent.Controls
+            all.Add(c)
+            all.AddRange(Descendants(c))
+        Next
+        Return all
+    End Function
+
+    Public Sub OnNextDialog(ByVal answer As Action(Of Form))
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.GetType().FullName.StartsWith("System.Windows.Forms.") Then
+                                       t.Stop()
+                                       answer(f)
+                                       Return
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>Types path into the next file dialog and presses Open or Save.</summary>
+    Public Sub AnswerFile(ByVal path As String)
+        OnNextDialog(Sub(f)
+                         Descendants(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                         Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                     End Sub)
+    End Sub
+
+    ''' <summary>Picks the index-th base colour in the next colour dialog and presses OK.</summary>
+    Public Sub AnswerColour(ByVal index As Integer)
+        OnNextDialog(Sub(f)
+                         Click(Descendants(f).Where(Function(c) c.GetType().Name = "SmallColorControl").ElementAt(index))
+                         Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                     End Sub)
+    End Sub
 End Module

@@ -43,11 +43,11 @@ Public Class LauncherTests
         Dim original As Byte() = File.ReadAllBytes(copy)
         launcher.CheckBox1.Checked = True
         Click(launcher.ZensaNorCusto_Apply)
-        Dim strings As String = PeStrings(copy)
+        Dim strings As String = PeRead(copy)
         For Each id As Integer In {33088, 33107, 33108, 33109, 33110, 62000, 62001}
-            Assert.Contains(id & vbTab & "No" & vbLf, strings)
+            Assert.Contains("string " & id & " No" & vbLf, strings)
         Next
-        Assert.Contains("33089" & vbTab & "Keep this text", strings)
+        Assert.Contains("string 33089 Keep this text", strings)
         Assert.Equal(original, File.ReadAllBytes(copy & "_Default.dll_"))
         Dim runs As Integer = Split(WaitForLog("UnInstall.bat"), "UnInstall.bat").Length
 
