@@ -104,12 +104,15 @@ Public Class GradientLabel
             format.Alignment = If(TextAlign.ToString().EndsWith("Left"), StringAlignment.Near, If(TextAlign.ToString().EndsWith("Right"), StringAlignment.Far, StringAlignment.Center))
             format.LineAlignment = If(TextAlign.ToString().StartsWith("Top"), StringAlignment.Near, If(TextAlign.ToString().StartsWith("Bottom"), StringAlignment.Far, StringAlignment.Center))
             path.AddString(Text, Font.FontFamily, CInt(Font.Style), g.DpiY * Font.SizeInPoints / 72, area, format)
-            ' The outline is drawn as a glow: wide faint strokes under narrower ones.
-            For w As Integer = OutlineWidth To 1 Step -3
-                Using pen As New Pen(Color.FromArgb(70, OutlineColor), w) With {.LineJoin = LineJoin.Round}
-                    g.DrawPath(pen, path)
-                End Using
-            Next
+            ' The outline is drawn as a glow: faint copies of the text shifted around it.
+            Using glow As New SolidBrush(Color.FromArgb(70, OutlineColor))
+                For angle As Integer = 0 To 315 Step 45
+                    If OutlineWidth = 0 Then Exit For
+                    g.TranslateTransform(CSng(OutlineWidth / 5 * Math.Cos(angle * Math.PI / 180)), CSng(OutlineWidth / 5 * Math.Sin(angle * Math.PI / 180)))
+                    g.FillPath(glow, path)
+                    g.ResetTransform()
+                Next
+            End Using
             Using brush As Brush = MakeBrush(area)
                 g.FillPath(brush, path)
             End Using
