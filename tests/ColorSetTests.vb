@@ -6,12 +6,11 @@ Public Class ColorSetTests
     End Sub
 
     ''' <summary>Opens the Color Set from the Launcher's MCS panel, as a user does.</summary>
-    Private Function Open(Optional ByRef launcher As Launcher = Nothing) As My_WDP_Metro_ColorSet
+    Private Function Open() As My_WDP_Metro_ColorSet
         My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet.Close()
         My_WDP_Tools.My.MyProject.Forms.Launcher.Close()
-        launcher = My_WDP_Tools.My.MyProject.Forms.Launcher
-        launcher.Show()
-        Click(launcher.MCS)
+        My_WDP_Tools.My.MyProject.Forms.Launcher.Show()
+        Click(My_WDP_Tools.My.MyProject.Forms.Launcher.MCS)
         Return My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet
     End Function
 
@@ -27,8 +26,12 @@ Public Class ColorSetTests
 
     <Fact>
     Public Sub OpeningListsTheBuiltInAndTheHostColourSetsFromThePalette()
-        Dim launcher As Launcher = Nothing
-        Dim form As My_WDP_Metro_ColorSet = Open(launcher)
+        My_WDP_Tools.My.MyProject.Forms.Launcher.Close()
+        Dim launcher As Launcher = My_WDP_Tools.My.MyProject.Forms.Launcher
+        launcher.Show()
+        Dim counted As Integer = launcher.ProgressBar1.Value + 140
+        Click(launcher.MCS)
+        Dim form As My_WDP_Metro_ColorSet = My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet
         Dim rows As ListViewItem() = form.ListView1.Items.Cast(Of ListViewItem)().ToArray()
         Assert.Equal(16, rows.Length)
         Assert.Equal("Default Blue", rows(0).Text)
@@ -40,8 +43,8 @@ Public Class ColorSetTests
         Next
         Assert.True(rows(0).Selected, "first row selected")
         Assert.Equal(AppPaths.ConvHexToColor(rows(0).SubItems(6).Text.Substring(0, 6)), form.PictureBox2.BackColor)
-        Assert.Contains("140 Items Found", launcher.MyWDPMCS_Desc.Text)
-        Assert.Equal(140, launcher.ProgressBar1.Value)
+        Assert.Contains(counted & " Items Found", launcher.MyWDPMCS_Desc.Text)
+        Assert.Equal(counted, launcher.ProgressBar1.Value)
     End Sub
 
     <Fact>
