@@ -26,6 +26,7 @@ Public Class ColorSetTests
 
     <Fact>
     Public Sub OpeningListsTheBuiltInAndTheHostColourSetsFromThePalette()
+        My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet.Close()
         My_WDP_Tools.My.MyProject.Forms.Launcher.Close()
         Dim launcher As Launcher = My_WDP_Tools.My.MyProject.Forms.Launcher
         launcher.Show()
