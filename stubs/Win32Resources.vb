@@ -105,20 +105,14 @@ End Class
 
 ''' <summary>Writes bitmap (RT_BITMAP) resources.</summary>
 Public Class ArchiveBuilder
-    Private _data As Byte()
-    Private _name As ResourceId
+    Inherits ResourceBuilder
+
+    Public Sub New()
+        MyBase.New(New ResourceId(2UI), Nothing, 0)
+    End Sub
 
     Public Sub AjouterCorrectifXDelta(ByVal data As Byte())
-        _data = data
-    End Sub
-
-    Public Sub AjouterPositions(ByVal name As ResourceId)
-        _name = name
-    End Sub
-
-    Public Sub AjouterDeltaFile(ByVal file As String)
-        If _data Is Nothing OrElse _name Is Nothing Then Throw New InvalidOperationException("Data and name must be set first.")
-        PeResources.Put(file, New ResourceId(2UI), _name, 0, _data)
+        AjouterDeltaBytes(data)
     End Sub
 End Class
 
