@@ -98,7 +98,7 @@ Public Module AppPaths
         Return BitConverter.ToString(data, offset, count).Replace("-", String.Empty)
     End Function
 
-    ''' <summary>Writes the last count bytes of newValue, high byte first, at byte offset.</summary>
+    ''' <summary>Writes the last count bytes of newValue, high byte first, at byte offset (oldValue is what the callers read there before).</summary>
     Public Sub WriteXML_WDP(ByVal file As String, ByVal offset As Integer, ByVal oldValue As Long, ByVal newValue As Long, ByVal count As Integer)
         Using s As New IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Write)
             s.Position = offset
@@ -168,8 +168,11 @@ Public Module AppPaths
         End Using
     End Sub
 
-    ''' <summary>Writes bitmap resource resourceId of exeFile to a .bmp file in tempFolder and returns its path.</summary>
-    Public Function UniversalHackFile(ByVal exeFile As String, ByVal resourceId As String, ByVal tempFolder As String, ByVal asPng As Boolean) As String
+    ''' <summary>
+    ''' Writes bitmap resource resourceId of exeFile to a .bmp file in tempFolder and returns its path.
+    ''' The callers pass False as the last argument; nothing here depends on it.
+    ''' </summary>
+    Public Function UniversalHackFile(ByVal exeFile As String, ByVal resourceId As String, ByVal tempFolder As String, ByVal flag As Boolean) As String
         Dim res As New ResourceBuilder(New ResourceId(2UI), New ResourceId(CUInt(resourceId)), 0)
         res.__n2d2daf27506331345f230ddf(exeFile)
         Dim dib As Byte() = res.nq

@@ -101,18 +101,21 @@ Public Class GradientLabel
         g.SmoothingMode = SmoothingMode.AntiAlias
         Dim area As New Rectangle(Padding.Left, Padding.Top, Math.Max(1, Width - Padding.Horizontal), Math.Max(1, Height - Padding.Vertical))
         Using path As New GraphicsPath, format As New StringFormat
-            format.Alignment = If(TextAlign.ToString().EndsWith("Left"), StringAlignment.Near, If(TextAlign.ToString().EndsWith("Right"), StringAlignment.Far, StringAlignment.Center))
-            format.LineAlignment = If(TextAlign.ToString().StartsWith("Top"), StringAlignment.Near, If(TextAlign.ToString().StartsWith("Bottom"), StringAlignment.Far, StringAlignment.Center))
+            ' ContentAlignment is one bit a cell: &H1, &H2, &H4 on the top row, &H10.. middle, &H100.. bottom.
+            Dim align As Integer = CInt(TextAlign)
+            format.Alignment = If((align And &H111) <> 0, StringAlignment.Near, If((align And &H444) <> 0, StringAlignment.Far, StringAlignment.Center))
+            format.LineAlignment = If(align < &H10, StringAlignment.Near, If(align >= &H100, StringAlignment.Far, StringAlignment.Center))
             path.AddString(Text, Font.FontFamily, CInt(Font.Style), g.DpiY * Font.SizeInPoints / 72, area, format)
             ' The outline is drawn as a glow: faint copies of the text shifted around it.
-            Using glow As New SolidBrush(Color.FromArgb(70, OutlineColor))
-                For angle As Integer = 0 To 315 Step 45
-                    If OutlineWidth = 0 Then Exit For
-                    g.TranslateTransform(CSng(OutlineWidth / 5 * Math.Cos(angle * Math.PI / 180)), CSng(OutlineWidth / 5 * Math.Sin(angle * Math.PI / 180)))
-                    g.FillPath(glow, path)
-                    g.ResetTransform()
-                Next
-            End Using
+            If OutlineWidth > 0 Then
+                Using glow As New SolidBrush(Color.FromArgb(70, OutlineColor))
+                    For angle As Integer = 0 To 315 Step 45
+                        g.TranslateTransform(CSng(OutlineWidth / 5 * Math.Cos(angle * Math.PI / 180)), CSng(OutlineWidth / 5 * Math.Sin(angle * Math.PI / 180)))
+                        g.FillPath(glow, path)
+                        g.ResetTransform()
+                    Next
+                End Using
+            End If
             Using brush As Brush = MakeBrush(area)
                 g.FillPath(brush, path)
             End Using

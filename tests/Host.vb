@@ -39,6 +39,15 @@ Public Module Host
     Public Function Log() As String
         Return If(File.Exists(StubLog), File.ReadAllText(StubLog), "")
     End Function
+
+    ''' <summary>Waits up to ten seconds for text to appear in the stand-ins' log, and returns the log.</summary>
+    Public Function WaitForLog(ByVal text As String) As String
+        For i As Integer = 1 To 100
+            If Host.Log().Contains(text) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return Host.Log()
+    End Function
 End Module
 
 ''' <summary>Helpers that act on the program as a user or an outside reader would.</summary>
@@ -56,17 +65,6 @@ Public Module Act
     ''' <summary>A PE file's resources as tests/peread.py lists them with python3-pefile, not with the program's reader.</summary>
     Public Function PeRead(ByVal file As String) As String
         Return Host.Run("/usr/bin/python3", """" & Path.Combine(Stubs(), "..", "tests", "peread.py") & """ """ & Unix(file) & """")
-    End Function
-End Module
-
-Partial Public Module HostLog
-    ''' <summary>Waits up to ten seconds for text to appear in the stand-ins' log, and returns the log.</summary>
-    Public Function WaitForLog(ByVal text As String) As String
-        For i As Integer = 1 To 100
-            If Host.Log().Contains(text) Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Return Host.Log()
     End Function
 End Module
 
