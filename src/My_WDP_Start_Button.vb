@@ -100,7 +100,7 @@ Public Class My_WDP_Start_Button
         OutGoingTemp = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".png"
         Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
         DestFilePath = TempFolder & "\" & "RUSTINE_A_POSER_WDP" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".exe"
-        RustineFilePathCC3 = TempFolder & "\" & "RUSTINE_A_POSER_WDP" & Now.TimeOfDay.ToString.Replace(":", "").Replace(",", "") & ".exe"
+        RustineFilePathCC3 = TempFolder & "\" & "RUSTINE_A_POSER_WDP_Back" & Now.TimeOfDay.ToString.Replace(":", "").Replace(",", "") & ".exe"
         RustineFilePath = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString.Replace(":", "").Replace(",", "") & ".exe"
 
         ' A backup is made only if none exists yet. Repeated applies therefore keep the first
