@@ -56,8 +56,7 @@ Public Class ColorSetTests
         Dim row As ListViewItem = form.ListView1.Items(13)
         row.Selected = True
         Assert.Equal(100 - CInt(CInt("&H" & row.SubItems(7).Text) / 255 * 100), form.TrackBar1.Value)
-        AnswerColour(3)
-        Click(form.PictureBox2)
+        AnswerColour(3, Sub() Click(form.PictureBox2))
         Dim colour As String = AppPaths.ConvIntToHex(form.PictureBox2.BackColor)
         Scroll(form.TrackBar1, 20)
         Assert.Equal("cc", row.SubItems(7).Text)
@@ -78,23 +77,19 @@ Public Class ColorSetTests
         Dim form As My_WDP_Metro_ColorSet = Open()
         Dim saved As String = Path.Combine(Host.Root, "colours" & Now.Ticks & ".xml")
         Dim before As String() = form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(r) r.SubItems(6).Text).ToArray()
-        AnswerFile(saved)
-        Click(form.MyWDMCS_Save)
+        AnswerFile(saved, Sub() Click(form.MyWDMCS_Save))
         Assert.Equal(16, Xml.Linq.XDocument.Load(saved).Descendants("ColorSchemeTitle").Count())
 
-        AnswerColour(5)
-        Click(form.PictureBox2)
+        AnswerColour(5, Sub() Click(form.PictureBox2))
         Assert.NotEqual(before(0), form.ListView1.Items(0).SubItems(6).Text)
-        AnswerFile(saved)
-        Click(form.MyWDMCS_Load)
+        AnswerFile(saved, Sub() Click(form.MyWDMCS_Load))
         Assert.Equal(before, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(r) r.SubItems(6).Text).ToArray())
     End Sub
 
     <Fact>
     Public Sub RestorePutsThePaletteBackAndReopensTheListFromIt()
         Dim form As My_WDP_Metro_ColorSet = Open()
-        AnswerColour(7)
-        Click(form.PictureBox2)
+        AnswerColour(7, Sub() Click(form.PictureBox2))
         Click(form.MyWDMCS_Apply)
         Click(form.MyWDMCS_Restore)
         Dim palette As String = Unix(AppPaths.FichierPalImg)

@@ -70,6 +70,8 @@ End Module
 
 ''' <summary>Answers the dialogs the program opens (Mono's own dialog forms), from within their modal loop.</summary>
 Public Module Dialogs
+    Private ReadOnly Answered As New HashSet(Of IntPtr)
+
     Public Function Descendants(ByVal parent As Control) As List(Of Control)
         Dim all As New List(Of Control)
         For Each c As Control In parent.Controls
@@ -79,33 +81,61 @@ Public Module Dialogs
         Return all
     End Function
 
-    Public Sub OnNextDialog(ByVal answer As Action(Of Form))
-        Dim t As New Timer With {.Interval = 200}
+    ''' <summary>
+    ''' Runs open, which makes the program show a dialog, and answers that dialog: a visible modal dialog
+    ''' form that was not answered before, pressed only once ready says its state is the one wanted.
+    ''' No answer outlives open. Returns the dialog that the form belongs to; fails if none was answered.
+    ''' </summary>
+    Private Function OnDialog(ByVal open As Action, ByVal ready As Func(Of Form, Boolean), ByVal press As Action(Of Form)) As CommonDialog
+        Dim answer As Form = Nothing
+        Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
-                                   If f.GetType().FullName.StartsWith("System.Windows.Forms.") Then
+                                   If f.GetType().FullName.StartsWith("System.Windows.Forms.") AndAlso f.Visible AndAlso f.Modal AndAlso Not Answered.Contains(f.Handle) Then
+                                       If Not ready(f) Then Return
                                        t.Stop()
-                                       answer(f)
+                                       Answered.Add(f.Handle)
+                                       answer = f
+                                       press(f)
                                        Return
                                    End If
                                Next
                            End Sub
         t.Start()
+        Try
+            open()
+        Finally
+            t.Stop()
+        End Try
+        Assert.True(answer IsNot Nothing, "the program opened no dialog to answer")
+        Assert.True(answer.DialogResult = DialogResult.OK, "the dialog was not closed with OK")
+        Return CType(answer.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(answer), CommonDialog)
+    End Function
+
+    ''' <summary>Runs open and answers the file dialog it shows with path: typed into the file-name box, Open or Save pressed once the box holds it.</summary>
+    Public Sub AnswerFile(ByVal path As String, ByVal open As Action)
+        Dim got As String = CType(OnDialog(open,
+                                          Function(f)
+                                              Dim box As ComboBox = Descendants(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                              If box.Text = path Then Return FileButton(f).CanSelect
+                                              box.Text = path
+                                              Return False
+                                          End Function,
+                                          Sub(f) FileButton(f).PerformClick()), FileDialog).FileName
+        Assert.True(got = path, "the file dialog gave the program " & got & " instead of " & path)
     End Sub
 
-    ''' <summary>Types path into the next file dialog and presses Open or Save.</summary>
-    Public Sub AnswerFile(ByVal path As String)
-        OnNextDialog(Sub(f)
-                         Descendants(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                         Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
-                     End Sub)
-    End Sub
+    Private Function FileButton(ByVal f As Form) As Button
+        Return Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save")
+    End Function
 
-    ''' <summary>Picks the index-th base colour in the next colour dialog and presses OK.</summary>
-    Public Sub AnswerColour(ByVal index As Integer)
-        OnNextDialog(Sub(f)
-                         Click(Descendants(f).Where(Function(c) c.GetType().Name = "SmallColorControl").ElementAt(index))
-                         Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                     End Sub)
+    ''' <summary>Runs open and answers the colour dialog it shows: picks the index-th base colour and presses OK.</summary>
+    Public Sub AnswerColour(ByVal index As Integer, ByVal open As Action)
+        OnDialog(open,
+                 Function(f) Descendants(f).Any(Function(c) c.GetType().Name = "SmallColorControl"),
+                 Sub(f)
+                     Click(Descendants(f).Where(Function(c) c.GetType().Name = "SmallColorControl").ElementAt(index))
+                     Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                 End Sub)
     End Sub
 End Module

@@ -17,7 +17,7 @@ Public Class ShareTests
         End Using
         Dim server As Process = Process.Start(Path.Combine(Stubs(), "ftp-server.sh"), "2171 """ & served & """")
         Try
-            Threading.Thread.Sleep(1500)
+            WaitForPort(2171)
             Environment.SetEnvironmentVariable("WDP_SHARE_FTP", "ftp://127.0.0.1:2171")
             My_WDP_Tools.My.MyProject.Forms.Launcher.Show()
             Click(My_WDP_Tools.My.MyProject.Forms.Launcher.MCS)
@@ -27,8 +27,7 @@ Public Class ShareTests
             dialog.NameTextBox.Text = "Night/Sky%1"
             dialog.KeyTextBox.Text = "An Artist"
             dialog.DescriptionTextBox.Text = "Dark blue tiles"
-            AnswerFile(picture)
-            Click(dialog.ImagePicture)
+            AnswerFile(picture, Sub() Click(dialog.ImagePicture))
             Click(dialog.ApplyButton)
 
             Dim sent As Xml.Linq.XElement = Xml.Linq.XDocument.Load(Path.Combine(folder, "Color_For_Night_Sky_1.xml")).Root.Element("ColorSet")
@@ -41,7 +40,22 @@ Public Class ShareTests
                 Assert.Equal(Color.Teal.ToArgb(), img.GetPixel(20, 15).ToArgb())
             End Using
         Finally
-            Process.Start("pkill", "-f ""pyftpdlib -i 127.0.0.1 -p 2171""").WaitForExit()
+            server.Kill()
+            server.WaitForExit()
         End Try
+    End Sub
+
+    ''' <summary>Waits up to ten seconds until the server takes a connection on the port.</summary>
+    Private Sub WaitForPort(ByVal port As Integer)
+        For i As Integer = 1 To 100
+            Try
+                Using New Net.Sockets.TcpClient("127.0.0.1", port)
+                End Using
+                Return
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Assert.True(False, "nothing listens on port " & port)
     End Sub
 End Class

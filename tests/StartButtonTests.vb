@@ -43,8 +43,7 @@ Public Class StartButtonTests
     End Function
 
     Private Sub Pick(ByVal box As PictureBox, ByVal file As String)
-        AnswerFile(Path.Combine(Pictures, file))
-        Click(box)
+        AnswerFile(Path.Combine(Pictures, file), Sub() Click(box))
     End Sub
 
     <Fact>
