@@ -7,8 +7,8 @@ Public Class ColorSetTests
 
     ''' <summary>Opens the Color Set from the Launcher's MCS panel, as a user does.</summary>
     Private Function Open() As My_WDP_Metro_ColorSet
-        My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet.Close()
-        My_WDP_Tools.My.MyProject.Forms.Launcher.Close()
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet)
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.Launcher)
         My_WDP_Tools.My.MyProject.Forms.Launcher.Show()
         Click(My_WDP_Tools.My.MyProject.Forms.Launcher.MCS)
         Return My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet
@@ -26,8 +26,8 @@ Public Class ColorSetTests
 
     <Fact>
     Public Sub OpeningListsTheBuiltInAndTheHostColourSetsFromThePalette()
-        My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet.Close()
-        My_WDP_Tools.My.MyProject.Forms.Launcher.Close()
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet)
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.Launcher)
         Dim launcher As Launcher = My_WDP_Tools.My.MyProject.Forms.Launcher
         launcher.Show()
         Dim counted As Integer = launcher.ProgressBar1.Value + 140

@@ -57,6 +57,15 @@ Public Module Act
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctrl, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Closes a form as Windows does, also when the program left it disabled: Mono's Close ignores a
+    ''' disabled form, and a later test would go on with it (and with its state). My.Forms then makes a new one.
+    ''' </summary>
+    Public Sub CloseForm(ByVal form As Form)
+        form.Enabled = True
+        form.Close()
+    End Sub
+
     ''' <summary>The path as the file system names it (the program writes Windows separators).</summary>
     Public Function Unix(ByVal path As String) As String
         Return path.Replace("\"c, "/"c).Replace("//", "/")

@@ -12,7 +12,7 @@ Public Class LauncherTests
 
     ''' <summary>Closes the Launcher and starts it again as the program does (its My.Forms instance).</summary>
     Private Function Restart() As Launcher
-        My_WDP_Tools.My.MyProject.Forms.Launcher.Close()
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.Launcher)
         Dim launcher As Launcher = My_WDP_Tools.My.MyProject.Forms.Launcher
         launcher.Show()
         Return launcher

@@ -19,6 +19,7 @@ Public Class ShareTests
         Try
             WaitForPort(2171)
             Environment.SetEnvironmentVariable("WDP_SHARE_FTP", "ftp://127.0.0.1:2171")
+            CloseForm(My_WDP_Tools.My.MyProject.Forms.Launcher)
             My_WDP_Tools.My.MyProject.Forms.Launcher.Show()
             Click(My_WDP_Tools.My.MyProject.Forms.Launcher.MCS)
             Click(My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet.MyWDMCS_Share)

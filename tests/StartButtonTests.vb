@@ -21,7 +21,7 @@ Public Class StartButtonTests
     End Sub
 
     Private Function Open() As My_WDP_Start_Button
-        My_WDP_Tools.My.MyProject.Forms.My_WDP_Start_Button.Close()
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.My_WDP_Start_Button)
         Dim form As My_WDP_Start_Button = My_WDP_Tools.My.MyProject.Forms.My_WDP_Start_Button
         form.Show()
         Return form
