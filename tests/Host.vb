@@ -79,8 +79,6 @@ End Module
 
 ''' <summary>Answers the dialogs the program opens (Mono's own dialog forms), from within their modal loop.</summary>
 Public Module Dialogs
-    Private ReadOnly Answered As New HashSet(Of IntPtr)
-
     Public Function Descendants(ByVal parent As Control) As List(Of Control)
         Dim all As New List(Of Control)
         For Each c As Control In parent.Controls
@@ -91,19 +89,18 @@ Public Module Dialogs
     End Function
 
     ''' <summary>
-    ''' Runs open, which makes the program show a dialog, and answers that dialog: a visible modal dialog
-    ''' form that was not answered before, pressed only once ready says its state is the one wanted.
-    ''' No answer outlives open. Returns the dialog that the form belongs to; fails if none was answered.
+    ''' Runs open, which makes the program show a dialog, and answers that dialog (a visible modal dialog
+    ''' form), pressed only once ready says its state is the one wanted. The answer ends with open, so it
+    ''' never reaches a later dialog. Returns the dialog that the form belongs to; fails if none was answered.
     ''' </summary>
     Private Function OnDialog(ByVal open As Action, ByVal ready As Func(Of Form, Boolean), ByVal press As Action(Of Form)) As CommonDialog
         Dim answer As Form = Nothing
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
-                                   If f.GetType().FullName.StartsWith("System.Windows.Forms.") AndAlso f.Visible AndAlso f.Modal AndAlso Not Answered.Contains(f.Handle) Then
+                                   If f.GetType().FullName.StartsWith("System.Windows.Forms.") AndAlso f.Visible AndAlso f.Modal Then
                                        If Not ready(f) Then Return
                                        t.Stop()
-                                       Answered.Add(f.Handle)
                                        answer = f
                                        press(f)
                                        Return
