@@ -90,7 +90,6 @@ Public Class [My_WDP_Metro_background]
         Else
             prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 208488, AppPaths.ConvHexToInt("NOT"), 3)
         End If
-        prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
 
         prev = prevcolor
         ColorSwatch.BackColor = AppPaths.ConvHexToColor(prevcolor)
@@ -315,7 +314,9 @@ Public Class [My_WDP_Metro_background]
                         myfond.Save(FondFichier, System.Drawing.Imaging.ImageFormat.Png)
 
                         'récupére l'image orginale
-                        Dim newImage As System.Drawing.Image = CType(System.Drawing.Image.FromFile(FondFichier).Clone(), System.Drawing.Image)
+                        Dim original As System.Drawing.Image = System.Drawing.Image.FromFile(FondFichier)
+                        Dim newImage As System.Drawing.Image = CType(original.Clone(), System.Drawing.Image)
+                        original.Dispose()
                         Dim g3 As Graphics = Graphics.FromImage(newImage)
                         g3.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
                         g3.CompositingQuality = System.Drawing.Drawing2D.CompositingQuality.HighQuality
@@ -515,7 +516,9 @@ Public Class [My_WDP_Metro_background]
                         myfond.Save(FondFichier, System.Drawing.Imaging.ImageFormat.Png)
 
                         'récupére l'image orginale
-                        Dim newImage As System.Drawing.Image = CType(System.Drawing.Image.FromFile(FondFichier).Clone(), System.Drawing.Image)
+                        Dim original As System.Drawing.Image = System.Drawing.Image.FromFile(FondFichier)
+                        Dim newImage As System.Drawing.Image = CType(original.Clone(), System.Drawing.Image)
+                        original.Dispose()
                         Dim g3 As Graphics = Graphics.FromImage(newImage)
                         g3.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
                         g3.CompositingQuality = System.Drawing.Drawing2D.CompositingQuality.HighQuality
@@ -565,12 +568,12 @@ Public Class [My_WDP_Metro_background]
                     A1.AjouterDeltaFile(OverlayTempFiles)
                     A1.AjouterPositions(New ResourceId(5232UI))
                     A1.AjouterDeltaFile(OverlayTempFiles)
+                    FileCleaner.PatchFichier(OverlayTempFiles)
 
+                    AppPaths.ReplaceFile(AppFiles.ft, OverlayTempFiles, Temp_File, Localizer.jc(137631812))
                 Catch ex As Exception
+                    MsgBox(ex.Message)
                 End Try
-                FileCleaner.PatchFichier(OverlayTempFiles)
-
-                AppPaths.ReplaceFile(AppFiles.ft, OverlayTempFiles, Temp_File, Localizer.jc(137631812))
 
             End If
             WorkProgress.Value += 1
@@ -734,13 +737,21 @@ Public Class [My_WDP_Metro_background]
             System.IO.File.Copy(AppFiles.fv, Temp_Picname)
 
             'get the Background color design 
-            prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
+            If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
+                prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
+            Else
+                prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 208488, AppPaths.ConvHexToInt("NOT"), 3)
+            End If
 
             prev = prevcolor
             ColorSwatch.BackColor = AppPaths.ConvHexToColor(prevcolor)
 
             'get the cal width from down of the image
-            prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
+                prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            Else
+                prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 208491, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            End If
             prevntrack = prevcal
             BrightnessTrackBar.Value = CInt(prevcal / 1)
             GradientLabelSeven.Text = BrightnessTrackBar.Value.ToString & "%"
@@ -749,7 +760,7 @@ Public Class [My_WDP_Metro_background]
             If (ExtraOptionCheckBox.Checked) Then
                 ImageDescription.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137630293), Launcher.FichierLang, Localizer.jc(137630255)).Replace("prod1", CStr(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) & "x" & CStr(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height))
             Else
-                ImageDescription.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137630293), Launcher.FichierLang, Localizer.jc(137630255)).Replace("prod1", CStr(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width * 2) & "x" & CStr(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2))
+                ImageDescription.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137630293), Launcher.FichierLang, Localizer.jc(137630255)).Replace("prod1", "1440x900")
             End If
 
             Me.Cursor = Cursors.Default
