@@ -64,13 +64,13 @@ Public Class Launcher
 
         CheckBox1.Checked = GetRemoveWaterMark()
         Try
-            My.Computer.Registry.CurrentUser.CreateSubKey("HKEY_CURRENT_USER\Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout")
+            My.Computer.Registry.CurrentUser.CreateSubKey("Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout")
         Catch
         End Try
 
         ' Registry.GetValue returns the default 1 only when the key exists but ForceSnap does not.
-        ' If the DesktopLayout key itself is absent, it returns Nothing, and the box starts
-        ' unchecked.
+        ' If the DesktopLayout key itself is absent (the CreateSubKey above failed), it returns
+        ' Nothing, and the box starts unchecked.
         CheckBox2.Checked = (My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout", "ForceSnap", 1) = 1)
         Try
             ' The Try leaves the box unchecked when the stored value cannot be compared with a
@@ -244,15 +244,15 @@ Public Class Launcher
 
         ' ForceSnap is always written as a DWORD, 1 or 0. Load reads a missing value as 1.
         If CheckBox2.Checked = True Then
-            My.Computer.Registry.CurrentUser.CreateSubKey("HKEY_CURRENT_USER\Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout")
+            My.Computer.Registry.CurrentUser.CreateSubKey("Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout")
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout", "ForceSnap", 1, Microsoft.Win32.RegistryValueKind.DWord)
         Else
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout", "ForceSnap", 0, Microsoft.Win32.RegistryValueKind.DWord)
         End If
 
-        ' Writing under HKEY_LOCAL_MACHINE and HKEY_CLASSES_ROOT needs write access to those
-        ' hives. Only the CreateSubKey calls are inside the Try, so a failing SetValue ends Apply
-        ' before the form is enabled again.
+        ' Writing under HKEY_LOCAL_MACHINE and HKEY_CLASSES_ROOT and into the install folder needs
+        ' write access to them. Without it the Try skips the switcher's remaining steps, and the
+        ' form is enabled again below.
         If CheckBox3.Checked = True Then
 
             Try
@@ -263,33 +263,33 @@ Public Class Launcher
                 My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Folder\shellex\StartMenuSwitcher")
                 My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\SharedTaskScheduler")
                 My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\SystemFileAssociations\image\shellex\PropertySheetHandlers\StartMenuSwitcher")
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "Advanced", "large", Microsoft.Win32.RegistryValueKind.String)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "StartMenuSwitcher_4Edit", "Yes", Microsoft.Win32.RegistryValueKind.String)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "StartMenuSwitcher_Dispo", "Yes", Microsoft.Win32.RegistryValueKind.String)
+
+                My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}", "", "zensaNor StartMenu Switcher", Microsoft.Win32.RegistryValueKind.String)
+                My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_", Microsoft.Win32.RegistryValueKind.String)
+
+                My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}\InprocServer32", "", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
+
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\ContextMenuHandlers\StartMenuSwitcher", "", "{41C399C0-4407-43b3-8497-C2AB6D078BC7}", Microsoft.Win32.RegistryValueKind.String)
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\ContextMenuHandlers\StartMenuSwitcher", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_", Microsoft.Win32.RegistryValueKind.String)
+
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\StartMenuSwitcher", "", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
+
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\PropertySheetHandlers\StartMenuSwitcher", "", "{41C399C0-4407-43b3-8497-C2AB6D078BC7}", Microsoft.Win32.RegistryValueKind.String)
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\PropertySheetHandlers\StartMenuSwitcher", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
+
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\SystemFileAssociations\image\shellex\PropertySheetHandlers\StartMenuSwitcher", "", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
+
+                If IO.File.Exists(AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_") = True Then
+                    IO.File.Delete(AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_")
+                End If
+
+                IO.File.WriteAllBytes(AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_", EmbeddedData.GetBlobResource())
             Catch
             End Try
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "Advanced", "large", Microsoft.Win32.RegistryValueKind.String)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "StartMenuSwitcher_4Edit", "Yes", Microsoft.Win32.RegistryValueKind.String)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer", "StartMenuSwitcher_Dispo", "Yes", Microsoft.Win32.RegistryValueKind.String)
-
-            My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}", "", "zensaNor StartMenu Switcher", Microsoft.Win32.RegistryValueKind.String)
-            My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_", Microsoft.Win32.RegistryValueKind.String)
-
-            My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}\InprocServer32", "", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
-
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\ContextMenuHandlers\StartMenuSwitcher", "", "{41C399C0-4407-43b3-8497-C2AB6D078BC7}", Microsoft.Win32.RegistryValueKind.String)
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\ContextMenuHandlers\StartMenuSwitcher", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_", Microsoft.Win32.RegistryValueKind.String)
-
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\StartMenuSwitcher", "", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
-
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\PropertySheetHandlers\StartMenuSwitcher", "", "{41C399C0-4407-43b3-8497-C2AB6D078BC7}", Microsoft.Win32.RegistryValueKind.String)
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Folder\shellex\PropertySheetHandlers\StartMenuSwitcher", "StartMenuSwitcher_Path", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
-
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\SystemFileAssociations\image\shellex\PropertySheetHandlers\StartMenuSwitcher", "", AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher.dll_", Microsoft.Win32.RegistryValueKind.String)
-
-            If IO.File.Exists(AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_") = True Then
-                IO.File.Delete(AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_")
-            End If
-
-            IO.File.WriteAllBytes(AppPaths.File_WDPC_Install & "\File_3rdParty\StartMenuSwitcher_Context.dll_", EmbeddedData.GetBlobResource())
         Else
             Try
                 ' Any failure in this block skips the deletes that follow it. The batch file and
@@ -297,7 +297,7 @@ Public Class Launcher
                 My.Computer.Registry.ClassesRoot.DeleteSubKeyTree("CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}", False)
                 My.Computer.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Classes\Folder\shellex\ContextMenuHandlers\StartMenuSwitcher")
                 My.Computer.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Classes\Folder\shellex\PropertySheetHandlers\StartMenuSwitcher")
-                My.Computer.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\SharedTaskScheduler")
+                My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\SharedTaskScheduler", True).DeleteValue("{41C399C0-4407-43b3-8497-C2AB6D078BC7}", False)
             Catch
             End Try
             AppPaths.RunProcess(AppPaths.File_WDPC_Install & "StartMenuSwitcher_DelContext.bat", "2>Nul", True)
@@ -308,7 +308,7 @@ Public Class Launcher
         End If
         Me.Enabled = True
         Me.Cursor = Cursors.Default
-        ZensaNorCusto_Apply.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "ZensaNorCusto_RemWaterM", FichierLang, "Remove Myphoto Tahoma 429 Error message")
+        ZensaNorCusto_Apply.Text = LireMultiLang_Text("ZensaNorCustoZensaNorCustoc51", "ZensaNorCusto_Apply", FichierLang, "Extra Option")
     End Sub
 
 #End Region

@@ -5,6 +5,7 @@ Public Class LauncherTests
     Private Const Layout As String = "HKEY_CURRENT_USER\Software\WindowsDesignPublishing\Codename Jupiter\DesktopLayout"
     Private Const Clsid As String = "CLSID\{41C399C0-4407-43b3-8497-C2AB6D078BC7}"
     Private Const Handler As String = "SOFTWARE\Classes\Folder\shellex\ContextMenuHandlers\StartMenuSwitcher"
+    Private Const Scheduler As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\SharedTaskScheduler"
 
     Public Sub New()
         Host.Ready()
@@ -108,6 +109,25 @@ Public Class LauncherTests
         Assert.Null(Registry.ClassesRoot.OpenSubKey(Clsid))
         Assert.Null(Registry.LocalMachine.OpenSubKey(Handler))
         Assert.Contains("StartMenuSwitcher_DelContext.bat 2>Nul", Host.Log())
+    End Sub
+
+    <Fact>
+    Public Sub RemovingTheSwitcherKeepsTheOtherProgramsEntriesInTheSharedTaskScheduler()
+        Dim launcher As Launcher = Restart()
+        Dim other As String = "{00000000-0000-0000-0000-0000000000A1}"
+        Registry.SetValue("HKEY_LOCAL_MACHINE\" & Scheduler, other, "Another program")
+        Registry.SetValue("HKEY_LOCAL_MACHINE\" & Scheduler, Clsid.Substring(6), "zensaNor StartMenu Switcher")
+        Try
+            launcher.CheckBox3.Checked = True
+            Click(launcher.ZensaNorCusto_Apply)
+            launcher.CheckBox3.Checked = False
+            Click(launcher.ZensaNorCusto_Apply)
+            Assert.Equal("Another program", Registry.GetValue("HKEY_LOCAL_MACHINE\" & Scheduler, other, Nothing))
+            Assert.Null(Registry.GetValue("HKEY_LOCAL_MACHINE\" & Scheduler, Clsid.Substring(6), Nothing))
+        Finally
+            Registry.LocalMachine.CreateSubKey(Scheduler).DeleteValue(other, False)
+            Registry.LocalMachine.CreateSubKey(Scheduler).DeleteValue(Clsid.Substring(6), False)
+        End Try
     End Sub
 
     <Fact>
