@@ -13,7 +13,8 @@ Public Class My_WDP_Start_Button
     End Sub
     Private Sub My_WDP_Start_Button_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The saved copies in DossierSauvegarde are used only when all three files exist there. If
-        ' any one is missing, the form is closed.
+        ' any one is missing, the form is closed, and with it the Launcher that opened it, as at
+        ' the end of a load.
         If Not IO.File.Exists(FichierCC3) Then
             If IO.File.Exists(DossierSauvegarde & "\" & "WindowsDestiny.exe") And IO.File.Exists(DossierSauvegarde & "\" & "WDSBeta.exe") And IO.File.Exists(DossierSauvegarde & "\" & "WDSMain.exe") Then
                 FichierCC3 = DossierSauvegarde & "\" & "WindowsDestiny.exe"
@@ -22,6 +23,8 @@ Public Class My_WDP_Start_Button
             Else
                 MsgBox(Nothing, MsgBoxStyle.OkOnly, Nothing)
                 Me.Close()
+                My.Forms.Launcher.Close()
+                Return
             End If
         End If
         PB_mGradientProgressBar(ProgressBar)
@@ -38,7 +41,7 @@ Public Class My_WDP_Start_Button
         ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(NOUVELLEDIRHACK)), 106, 318), Bitmap)
         ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(NOUVELLEDIRHACK, TempFolder))), 106, 318), Bitmap)
         ' The preview starts on the third frame, which sits at y = 212 (2 × 106).
-        PreviewPictureBox.Image = CType(UniversalRedimBMP(ClassHacksAndDesignBMP, 0, 212, 106, 318), Image)
+        PreviewPictureBox.Image = CType(UniversalRedimBMP(ClassHacksAndDesignBMP, 0, 212, 106, 106), Image)
         AnimationTimer.Enabled = True
         LogoPictureBox.Image = ClassAnimHacksAndDesignBMP
         My.Forms.Launcher.Close()
@@ -77,7 +80,7 @@ Public Class My_WDP_Start_Button
         Dim procArray() As Process
         ' Each matching process is asked to close and then waited on until it exits. Messages are
         ' pumped meanwhile so the window keeps repainting.
-        procArray = Process.GetProcessesByName("WDSB.exe")
+        procArray = Process.GetProcessesByName("WDSB")
         Dim proc As Process
         For Each proc In procArray
             SendMessage(proc.Handle, 1UI)
@@ -395,7 +398,9 @@ Public Class My_WDP_Start_Button
             ' A BMP is redrawn onto a fresh 106x318 bitmap. It then goes out as PNG and back
             ' through a BMP file, so ClassHacksAndDesignBMP is loaded from the converted file.
             If FileBrowser.FileName Like "*.bmp" = True Then
-                ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(FileBrowser.FileName), 106, 318), Bitmap)
+                Using picked As Image = Image.FromFile(FileBrowser.FileName)
+                    ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(picked, 106, 318), Bitmap)
+                End Using
                 Dim bmp As New Bitmap(106, 318)
                 Dim g As Graphics = Graphics.FromImage(bmp)
                 g.DrawImage(ClassAnimHacksAndDesignBMP, 0, 0, 106, 318)
@@ -403,12 +408,14 @@ Public Class My_WDP_Start_Button
                 Dim Tempfilename = TempFolder & "\" & "Temp" & Now.TimeOfDay.ToString().Replace(":", String.Empty).Replace(",", String.Empty) & ".bmp"
                 bmp.Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 106, 318)
-                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(Tempfilename)), 106, 318), Bitmap)
+                Using converted As Image = Image.FromFile(GdiPath(Tempfilename))
+                    ClassHacksAndDesignBMP = CType(UniversalRedimBMP(converted, 106, 318), Bitmap)
+                End Using
             Else
-                ' Any other format goes through UniversalHackFile first for the animated image,
-                ' while the plain image is loaded straight from the chosen file.
+                ' Any other format (TGA included) goes through UniversalHackFile for the animated
+                ' image, and the plain image is taken from that one.
                 ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(FileBrowser.FileName, TempFolder))), 106, 318), Bitmap)
-                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(FileBrowser.FileName), 106, 318), Bitmap)
+                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(ClassAnimHacksAndDesignBMP, 106, 318), Bitmap)
             End If
             AnimationTimer.Enabled = True
             LogoPictureBox.Image = ClassAnimHacksAndDesignBMP
@@ -443,7 +450,7 @@ Public Class My_WDP_Start_Button
                 ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(Tempfilename)), 66, 66), Bitmap)
             Else
                 ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(FileBrowser.FileName, TempFolder))), 66, 66), Bitmap)
-                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(FileBrowser.FileName), 66, 66), Bitmap)
+                ClassHacksAndDesignBMP = CType(UniversalRedimBMP(ClassAnimHacksAndDesignBMP, 66, 66), Bitmap)
             End If
             ' The canvas is transparent 32bpp premultiplied ARGB at 96 dpi. It matches the 106x318
             ' strip used everywhere else.
@@ -488,13 +495,14 @@ Public Class My_WDP_Start_Button
         End If
     End Sub
     ''' <summary>
-    ''' Restoring deletes the .bak files of WDSBeta.exe and WDSMain.exe. Only FichierCC3 is written
-    ''' back, from its own .bak, and only if that backup exists.
+    ''' Restoring writes WDSBeta.exe and WDSMain.exe back from their .bak files and then deletes
+    ''' those backups. FichierCC3 is written back from its own .bak, which is kept. Each file is
+    ''' written back only if its backup exists.
     ''' </summary>
     Private Sub RestoreButton_Click(sender As Object, e As EventArgs) Handles RestoreButton.Click
         Me.Enabled = False
         Dim procArray() As Process
-        procArray = Process.GetProcessesByName("WDSB.exe")
+        procArray = Process.GetProcessesByName("WDSB")
         Dim proc As Process
         For Each proc In procArray
             SendMessage(proc.Handle, 1UI)
@@ -505,7 +513,9 @@ Public Class My_WDP_Start_Button
         Next
         ' Any program named WDSB.exe is closed first, the same way as in ApplyButton_Click, before
         ' the files change.
+        If IO.File.Exists(DossierRacine & "\WDSBeta.exe.bak") Then ReplaceFile(DossierRacine & "\WDSBeta.exe", DossierRacine & "\WDSBeta.exe.bak", TempFolder, ".bak")
         If IO.File.Exists(DossierRacine & "\WDSBeta.exe.bak") Then FileDelete(DossierRacine & "", "" & DossierRacine & "\WDSBeta.exe.bak", True)
+        If IO.File.Exists(DossierRacine & "\WDSMain.exe.bak") Then ReplaceFile(DossierRacine & "\WDSMain.exe", DossierRacine & "\WDSMain.exe.bak", TempFolder, ".bak")
         If IO.File.Exists(DossierRacine & "\WDSMain.exe.bak") Then FileDelete(DossierRacine & "", "" & DossierRacine & "\WDSMain.exe.bak", True)
         If IO.File.Exists(FichierCC3 & ".bak") Then ReplaceFile(FichierCC3, FichierCC3 & ".bak", TempFolder, ".bak")
         ' WDSMain.exe is started again before the preview reloads from the restored FichierCC3.
@@ -514,7 +524,7 @@ Public Class My_WDP_Start_Button
         Dim NOUVELLEDIRHACK As String = UniversalHackFile(FichierCC3, CStr(6808), TempFolder, False)
         ClassHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(NOUVELLEDIRHACK)), 106, 318), Bitmap)
         ClassAnimHacksAndDesignBMP = CType(UniversalRedimBMP(Image.FromFile(GdiPath(UniversalHackFile(NOUVELLEDIRHACK, TempFolder))), 106, 318), Bitmap)
-        PreviewPictureBox.Image = CType(UniversalRedimBMP(ClassHacksAndDesignBMP, 0, 212, 106, 318), Image)
+        PreviewPictureBox.Image = CType(UniversalRedimBMP(ClassHacksAndDesignBMP, 0, 212, 106, 106), Image)
         AnimationTimer.Enabled = True
         LogoPictureBox.Image = ClassAnimHacksAndDesignBMP
         RestoreButton.Text = Launcher.LireMultiLang_Text("", "", Launcher.FichierLang, "MWDSB_Button_Apply_Text")

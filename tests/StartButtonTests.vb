@@ -4,7 +4,7 @@ Public Class StartButtonTests
     Private Const Frames As String = "FF0000FF 00FF00FF 0000FFFF"
     Private ReadOnly Pictures As String = Path.Combine(Host.Root, "pictures")
 
-    ''' <summary>The pictures a user picks: a 106x318 strip of red, green and blue frames as .bmp and .jpg, and a 66x66 magenta .bmp.</summary>
+    ''' <summary>The pictures a user picks: a 106x318 strip of red, green and blue frames as .bmp, .jpg and .tga (32-bit, uncompressed, bottom-up), and a 66x66 magenta .bmp.</summary>
     Public Sub New()
         Host.Ready()
         If Directory.Exists(Pictures) Then Return
@@ -15,6 +15,14 @@ Public Class StartButtonTests
             g.FillRectangle(Brushes.Blue, 0, 212, 106, 106)
             strip.Save(Path.Combine(Pictures, "strip.bmp"), Imaging.ImageFormat.Bmp)
             strip.Save(Path.Combine(Pictures, "strip.jpg"), Imaging.ImageFormat.Jpeg)
+            Dim tga As New List(Of Byte)({0, 0, 2, 0, 0, 0, 0, 0, 0, 0, 0, 0, 106, 0, 62, 1, 32, 8})
+            For y As Integer = 317 To 0 Step -1
+                Dim c As Color = strip.GetPixel(0, y)
+                For x As Integer = 1 To 106
+                    tga.AddRange({c.B, c.G, c.R, c.A})
+                Next
+            Next
+            File.WriteAllBytes(Path.Combine(Pictures, "strip.tga"), tga.ToArray())
             Graphics.FromImage(frame).Clear(Color.Magenta)
             frame.Save(Path.Combine(Pictures, "single.bmp"), Imaging.ImageFormat.Bmp)
         End Using
@@ -63,7 +71,7 @@ Public Class StartButtonTests
     <Fact>
     Public Sub PickingAStripOrASinglePictureFillsTheLargePicture()
         Dim form As My_WDP_Start_Button = Open()
-        For Each strip As String In {"strip.bmp", "strip.jpg"}
+        For Each strip As String In {"strip.bmp", "strip.jpg", "strip.tga"}
             form.ApplyButton.Enabled = False
             Pick(form.LogoPictureBox, strip)
             Assert.Equal({"FF0000FF", "00FF00FF", "0000FFFF"}, {Pixel(form.LogoPictureBox.Image, 53, 53), Pixel(form.LogoPictureBox.Image, 53, 159), Pixel(form.LogoPictureBox.Image, 53, 265)})
@@ -102,8 +110,50 @@ Public Class StartButtonTests
     End Sub
 
     <Fact>
-    Public Sub RestorePutsTheProgramFileBackAndDeletesTheOtherBackups()
+    Public Sub OpeningWithoutTheProgramFileOrItsSavedCopiesClosesTheFormWithoutFailing()
+        Dim cc3 As String = Unix(AppPaths.FichierCC3)
+        File.Move(cc3, cc3 & ".away")
+        Dim failures As New List(Of Exception)
+        Dim onFailure As Threading.ThreadExceptionEventHandler = Sub(o, e) failures.Add(e.Exception)
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms
+                                        If f.GetType().FullName.StartsWith("System.Windows.Forms.") AndAlso f.Visible AndAlso f.Modal Then f.Close() : Return
+                                    Next
+                                End Sub
+        answer.Start()
+        AddHandler Application.ThreadException, onFailure
+        Try
+            Dim form As My_WDP_Start_Button = Open()
+            Assert.False(form.Visible)
+            Assert.Empty(failures)
+        Finally
+            answer.Stop()
+            RemoveHandler Application.ThreadException, onFailure
+            File.Move(cc3 & ".away", cc3)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ApplyClosesTheRunningProgramBeforeItPatches()
+        Dim program As String = Path.Combine(Host.Root, "WDSB.exe")
+        If Not File.Exists(program) Then File.Copy("/bin/sleep", program)
+        Dim running As Process = Process.Start(New ProcessStartInfo(program, "30") With {.UseShellExecute = False})
+        Try
+            Dim form As My_WDP_Start_Button = Open()
+            Pick(form.LogoPictureBox, "strip.bmp")
+            Click(form.ApplyButton)
+            Assert.True(running.HasExited)
+        Finally
+            If Not running.HasExited Then running.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RestorePutsTheProductFilesBackAndDeletesTheOtherBackups()
         Dim form As My_WDP_Start_Button = Open()
+        Dim others As String() = {Unix(AppPaths.FichierBack), Unix(AppPaths.FichierMain)}
+        Dim before As Byte()() = others.Select(Function(f) If(File.Exists(f & ".bak"), File.ReadAllBytes(f & ".bak"), File.ReadAllBytes(f))).ToArray()
         form.ExtraFilesCheckBox.Checked = True
         Pick(form.LogoPictureBox, "strip.bmp")
         Click(form.ApplyButton)
@@ -112,6 +162,8 @@ Public Class StartButtonTests
         Assert.Equal(File.ReadAllBytes(cc3 & ".bak"), File.ReadAllBytes(cc3))
         Assert.False(File.Exists(Unix(AppPaths.FichierBack) & ".bak"))
         Assert.False(File.Exists(Unix(AppPaths.FichierMain) & ".bak"))
+        Assert.Equal(before(0), File.ReadAllBytes(others(0)))
+        Assert.Equal(before(1), File.ReadAllBytes(others(1)))
         Assert.Equal(Frames6808(cc3)(0), Pixel(form.LogoPictureBox.Image, 53, 53))
     End Sub
 
