@@ -112,7 +112,7 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         Dim chars As Char() = title.ToCharArray()
         Dim invalid As Char() = Path.GetInvalidFileNameChars()
         For i As Integer = 0 To chars.Length - 1
-            If Array.IndexOf(invalid, chars(i)) >= 0 OrElse chars(i) = "%"c Then
+            If Array.IndexOf(invalid, chars(i)) >= 0 OrElse chars(i) = "%"c OrElse chars(i) = "#"c Then
                 chars(i) = "_"c
             End If
         Next
@@ -136,7 +136,7 @@ Public Class ZensaNorMetroColorSet_Share_Upload
             With uploadtargetRequest
                 .Credentials = uploadtargetCredential
                 .Method = System.Net.WebRequestMethods.Ftp.UploadFile
-                .EnableSsl = False
+                .EnableSsl = True
                 .KeepAlive = False
                 .Proxy = Nothing
                 .UseBinary = True
