@@ -29,6 +29,7 @@ Public Class My_WDP_Metro_ColorSet
                 MsgBox("File PhotoMetro_XXXXXXXXXX.xml not found !" + vbNewLine + "Please Recopy file to ..\Program Files\Common Files\PhotoMetro_XXXXXXXXXX.xml || PhotoMetro_XXXXXXXXXX.xml not found !" + vbNewLine + "Veuillez recopier le bon fichier, à la racine de ..\Program Files\Common Files\PhotoMetro_XXXXXXXXXX.xml", MsgBoxStyle.OkOnly)
 
                 Me.Close()
+                Exit Sub
             End If
         End If
 
@@ -160,13 +161,15 @@ exitImg_1:
                     g2.DrawImage(pngIcoColorIMg, New Rectangle(1, 1, 22, 22))
                     g2.Flush()
                     g2.Dispose()
-                    ' Image.FromFile keeps its file open while the image lives. A name with the
-                    ' time of day in it avoids writing over a file still held from an earlier
-                    ' pass.
+                    ' The swatch is read from the file's bytes, so the file is not held open. The
+                    ' name has the time of day in it.
                     Dim PathImgCOlor As String = CStr(WDMetroColorSet_Temp & "\" & "####" & iter_author.Current.TypedValue & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png")
                     OutputImgPng.Save(AppPaths.GdiPath(PathImgCOlor), System.Drawing.Imaging.ImageFormat.Png)
+                    pngIcoImg.Dispose()
+                    pngIcoColorIMg.Dispose()
+                    OutputImgPng.Dispose()
                     Dim ImagegName As String = CStr("####" & iter_author.Current.TypedValue)
-                    Dim ImgClr As Image = Image.FromFile(AppPaths.GdiPath(PathImgCOlor))
+                    Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(AppPaths.GdiPath(PathImgCOlor))))
                     ' The old image with the same key is removed first, so a reload replaces the
                     ' swatch instead of leaving duplicates.
                     If MyImagerie.Images.ContainsKey(ImagegName) Then
@@ -267,14 +270,17 @@ forceExitURL_1:
                 g2.DrawImage(pngIcoColorIMg, New Rectangle(1, 1, 22, 22))
                 g2.Flush()
                 g2.Dispose()
-                ' The file name uses the entry's column 1 value plus the time of day, for the same
-                ' locked-file reason as during loading.
+                ' The file name uses the entry's column 1 value plus the time of day, as during
+                ' loading.
                 Dim PathImgCOlor As String = WDMetroColorSet_Temp + "\" & item.SubItems(1).Text & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
                 OutputImgPng.Save(AppPaths.GdiPath(PathImgCOlor), System.Drawing.Imaging.ImageFormat.Png)
+                pngIcoImg.Dispose()
+                pngIcoColorIMg.Dispose()
+                OutputImgPng.Dispose()
                 '## Récupération du nom de la ligne branche du titre en cours
                 Dim ImagegName As String = "####" & item.SubItems(1).Text
                 '## Instanciation de l'image .PNG > Save dans l'imagerie
-                Dim ImgClr As Image = Image.FromFile(AppPaths.GdiPath(PathImgCOlor))
+                Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(AppPaths.GdiPath(PathImgCOlor))))
                 If ImageList1.Images.ContainsKey(ImagegName) Then
                     ImageList1.Images.RemoveByKey(ImagegName)
                 End If
@@ -389,10 +395,9 @@ forceExitURL_1:
         Dim navigator As XPath.XPathNavigator = doc.CreateNavigator()
         Dim WDPICO As XPath.XPathNodeIterator = navigator.Select("/ThemeSet/Theme/ColorSchemeTitle")
         Do While WDPICO.MoveNext()
-            ' Like treats characters such as *, ? and # in a title as a pattern. UCase on both
-            ' sides makes the match case-insensitive. The whole parent Theme of every match is
-            ' removed.
-            If UCase(WDPICO.Current.TypedValue) Like UCase(Lvi.Text) Then
+            ' The titles are compared as plain text. UCase on both sides makes the match
+            ' case-insensitive. The whole parent Theme of every match is removed.
+            If UCase(WDPICO.Current.TypedValue) = UCase(Lvi.Text) Then
                 WDPICO.Current.MoveToParent()
                 WDPICO.Current.DeleteSelf()
             End If
@@ -435,10 +440,11 @@ forceExitURL_1:
         xdoc_IniFile_Tweaker.Load(XMLTemp)
         Dim navigator2 As XPath.XPathNavigator = xdoc_IniFile_Tweaker.CreateNavigator()
 
-        ' The title is placed inside single quotes in the XPath. A title that contains an
-        ' apostrophe, or one with no matching Theme, throws here, and the loader calling this does
-        ' not catch it.
-        Lvi.SubItems.Item(6).Text = navigator2.SelectSingleNode("/ThemeSet/Theme[ColorSchemeTitle = '" & Lvi.Text & "']/BackgroundColor").TypedValue.ToString
+        ' The title goes into the XPath as concat() of single-quoted parts, with each apostrophe
+        ' in double quotes. A row with no matching Theme in the file keeps its colour.
+        Dim BackgroundNode As XPath.XPathNavigator = navigator2.SelectSingleNode("/ThemeSet/Theme[ColorSchemeTitle = concat('" & Lvi.Text.Replace("'", "', ""'"", '") & "', '')]/BackgroundColor")
+        If BackgroundNode Is Nothing Then Exit Sub
+        Lvi.SubItems.Item(6).Text = BackgroundNode.TypedValue.ToString
 
 
         Dim pngIcoImg As New Bitmap(24, 24, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
@@ -481,8 +487,11 @@ exitimg52_1_img_2:
         g2.Dispose()
         Dim PathImgCOlor As String = WDMetroColorSet_Temp & "\" & Lvi.SubItems(1).Text & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
         OutputImgPng.Save(AppPaths.GdiPath(PathImgCOlor), System.Drawing.Imaging.ImageFormat.Png)
+        pngIcoImg.Dispose()
+        pngIcoColorIMg.Dispose()
+        OutputImgPng.Dispose()
         '## MaJ Image
-        Dim ImgClr As Image = Image.FromFile(AppPaths.GdiPath(PathImgCOlor))
+        Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(AppPaths.GdiPath(PathImgCOlor))))
         ' This key is the bare column 1 text, while the loader and the picker prefix theirs with
         ' "####".
         If ImageList1.Images.ContainsKey(Lvi.SubItems(1).Text) Then ImageList1.Images.RemoveByKey(Lvi.SubItems(1).Text)

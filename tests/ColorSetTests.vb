@@ -103,6 +103,65 @@ Public Class ColorSetTests
     End Sub
 
     <Fact>
+    Public Sub OpeningWithoutThePaletteFilesShowsTheMessageAndClosesTheForm()
+        Dim png As String = Path.Combine(Host.Root, "CommonFiles", "WDMetro_ColorSet_19_07_1983_22_22_22_L092005.png")
+        Dim tempPal As String = AppPaths.FichierTempPal, palImg As String = AppPaths.FichierPalImg
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet)
+        CloseForm(My_WDP_Tools.My.MyProject.Forms.Launcher)
+        File.Move(png, png & ".away")
+        Try
+            ' As on a first start: no palette has been taken yet.
+            AppPaths.FichierTempPal = String.Empty
+            AppPaths.FichierPalImg = String.Empty
+            My_WDP_Tools.My.MyProject.Forms.Launcher.Show()
+            Dim answered As Boolean = False
+            Dim t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().FullName.StartsWith("System.Windows.Forms.MessageBox") AndAlso f.Visible Then
+                                           t.Stop()
+                                           answered = True
+                                           Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                           Return
+                                       End If
+                                   Next
+                               End Sub
+            Dim thrown As Exception = Nothing
+            Dim onThrow As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown = e.Exception
+            AddHandler Application.ThreadException, onThrow
+            t.Start()
+            Click(My_WDP_Tools.My.MyProject.Forms.Launcher.MCS)
+            t.Stop()
+            RemoveHandler Application.ThreadException, onThrow
+            Assert.Null(thrown)
+            Assert.True(answered, "no message box")
+            Assert.False(My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet.Visible)
+        Finally
+            File.Move(png & ".away", png)
+            AppPaths.FichierTempPal = tempPal
+            AppPaths.FichierPalImg = palImg
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoadTakesATitleWithAnApostropheAndKeepsARowThatTheFileLacks()
+        Dim form As My_WDP_Metro_ColorSet = Open()
+        Dim saved As String = Path.Combine(Host.Root, "titles" & Now.Ticks & ".xml")
+        form.ListView1.Items(0).Text = "Tom's Blue"
+        Dim ocean As String = form.ListView1.Items(1).SubItems(6).Text
+        AnswerFile(saved, Sub() Click(form.MyWDMCS_Save))
+        Dim doc As Xml.Linq.XDocument = Xml.Linq.XDocument.Load(saved)
+        doc.Descendants("ColorSchemeTitle").First(Function(t) t.Value = "Tom's Blue").Parent.Element("BackgroundColor").Value = "123456FF"
+        doc.Descendants("ColorSchemeTitle").First(Function(t) t.Value = "Ocean").Parent.Remove()
+        doc.Save(saved)
+
+        AnswerFile(saved, Sub() Click(form.MyWDMCS_Load))
+        Assert.True(form.Enabled, "form enabled after Load")
+        Assert.Equal("123456FF", form.ListView1.Items(0).SubItems(6).Text)
+        Assert.Equal(ocean, form.ListView1.Items(1).SubItems(6).Text)
+    End Sub
+
+    <Fact>
     Public Sub TheWebsiteLinkHandsItsAddressToTheBrowser()
         Click(Open().GLabel4)
         Assert.Contains("xdg-open http://project-site.example", WaitForLog("project-site.example"))
