@@ -29,6 +29,10 @@ Public Class My_WDP_Metro_ColorSet
                 MsgBox("File PhotoMetro_XXXXXXXXXX.xml not found !" + vbNewLine + "Please Recopy file to ..\Program Files\Common Files\PhotoMetro_XXXXXXXXXX.xml || PhotoMetro_XXXXXXXXXX.xml not found !" + vbNewLine + "Veuillez recopier le bon fichier, à la racine de ..\Program Files\Common Files\PhotoMetro_XXXXXXXXXX.xml", MsgBoxStyle.OkOnly)
 
                 Me.Close()
+                ' The Launcher, left disabled by the click that opened this form, is closed as at
+                ' the end of a load.
+                My.Forms.Launcher.Enabled = True
+                My.Forms.Launcher.Close()
                 Exit Sub
             End If
         End If
