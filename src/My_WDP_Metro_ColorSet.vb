@@ -173,7 +173,7 @@ exitImg_1:
                     pngIcoColorIMg.Dispose()
                     OutputImgPng.Dispose()
                     Dim ImagegName As String = CStr("####" & iter_author.Current.TypedValue)
-                    Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(AppPaths.GdiPath(PathImgCOlor))))
+                    Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(PathImgCOlor)))
                     ' The old image with the same key is removed first, so a reload replaces the
                     ' swatch instead of leaving duplicates.
                     If MyImagerie.Images.ContainsKey(ImagegName) Then
@@ -284,7 +284,7 @@ forceExitURL_1:
                 '## Récupération du nom de la ligne branche du titre en cours
                 Dim ImagegName As String = "####" & item.SubItems(1).Text
                 '## Instanciation de l'image .PNG > Save dans l'imagerie
-                Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(AppPaths.GdiPath(PathImgCOlor))))
+                Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(PathImgCOlor)))
                 If ImageList1.Images.ContainsKey(ImagegName) Then
                     ImageList1.Images.RemoveByKey(ImagegName)
                 End If
@@ -495,7 +495,7 @@ exitimg52_1_img_2:
         pngIcoColorIMg.Dispose()
         OutputImgPng.Dispose()
         '## MaJ Image
-        Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(AppPaths.GdiPath(PathImgCOlor))))
+        Dim ImgClr As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(PathImgCOlor)))
         ' This key is the bare column 1 text, while the loader and the picker prefix theirs with
         ' "####".
         If ImageList1.Images.ContainsKey(Lvi.SubItems(1).Text) Then ImageList1.Images.RemoveByKey(Lvi.SubItems(1).Text)

@@ -8,10 +8,10 @@
 cert=$HOME/.config/wdp-ftp-standin
 if [ ! -f "$cert.crt" ]; then
   mkdir -p "$HOME/.config" && (umask 077; openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -keyout "$cert.key" \
-    -out "$cert.crt.new" -subj "/CN=127.0.0.1/O=WDP stand-in $(date +%s%N)" -addext subjectAltName=IP:127.0.0.1 2>/dev/null) &&
+    -out "$cert.crt.new" -subj "/CN=127.0.0.1/O=WDP stand-in" -addext subjectAltName=IP:127.0.0.1 2>/dev/null) &&
     cert-sync --user "$cert.crt.new" >/dev/null && mv "$cert.crt.new" "$cert.crt" || exit 1
 fi
-exec /usr/bin/python3 - "$1" "${2%/}" "$cert" <<'EOF'
+exec /usr/bin/python3 - "$1" "$2" "$cert" <<'EOF'
 import sys
 from pyftpdlib.authorizers import DummyAuthorizer
 from pyftpdlib.handlers import TLS_FTPHandler

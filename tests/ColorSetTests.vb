@@ -114,27 +114,7 @@ Public Class ColorSetTests
             AppPaths.FichierTempPal = String.Empty
             AppPaths.FichierPalImg = String.Empty
             My_WDP_Tools.My.MyProject.Forms.Launcher.Show()
-            Dim answered As Boolean = False
-            Dim t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().FullName.StartsWith("System.Windows.Forms.MessageBox") AndAlso f.Visible Then
-                                           t.Stop()
-                                           answered = True
-                                           Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                           Return
-                                       End If
-                                   Next
-                               End Sub
-            Dim thrown As Exception = Nothing
-            Dim onThrow As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown = e.Exception
-            AddHandler Application.ThreadException, onThrow
-            t.Start()
-            Click(My_WDP_Tools.My.MyProject.Forms.Launcher.MCS)
-            t.Stop()
-            RemoveHandler Application.ThreadException, onThrow
-            Assert.Null(thrown)
-            Assert.True(answered, "no message box")
+            Assert.Empty(AnswerMessage(Sub() Click(My_WDP_Tools.My.MyProject.Forms.Launcher.MCS)))
             Assert.False(My_WDP_Tools.My.MyProject.Forms.My_WDP_Metro_ColorSet.Visible)
         Finally
             File.Move(png & ".away", png)

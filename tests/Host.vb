@@ -91,9 +91,9 @@ Public Module Dialogs
     ''' <summary>
     ''' Runs open, which makes the program show a dialog, and answers that dialog (a visible modal dialog
     ''' form), pressed only once ready says its state is the one wanted. The answer ends with open, so it
-    ''' never reaches a later dialog. Returns the dialog that the form belongs to; fails if none was answered.
+    ''' never reaches a later dialog. Returns the dialog form; fails if none was answered.
     ''' </summary>
-    Private Function OnDialog(ByVal open As Action, ByVal ready As Func(Of Form, Boolean), ByVal press As Action(Of Form)) As CommonDialog
+    Private Function OnDialog(ByVal open As Action, ByVal ready As Func(Of Form, Boolean), ByVal press As Action(Of Form)) As Form
         Dim answer As Form = Nothing
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
@@ -115,19 +115,21 @@ Public Module Dialogs
         End Try
         Assert.True(answer IsNot Nothing, "the program opened no dialog to answer")
         Assert.True(answer.DialogResult = DialogResult.OK, "the dialog was not closed with OK")
-        Return CType(answer.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(answer), CommonDialog)
+        Return answer
     End Function
 
     ''' <summary>Runs open and answers the file dialog it shows with path: typed into the file-name box, Open or Save pressed once the box holds it.</summary>
     Public Sub AnswerFile(ByVal path As String, ByVal open As Action)
-        Dim got As String = CType(OnDialog(open,
-                                          Function(f)
-                                              Dim box As ComboBox = Descendants(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                              If box.Text = path Then Return FileButton(f).CanSelect
-                                              box.Text = path
-                                              Return False
-                                          End Function,
-                                          Sub(f) FileButton(f).PerformClick()), FileDialog).FileName
+        Dim answer As Form = OnDialog(open,
+                                      Function(f)
+                                          Dim box As ComboBox = Descendants(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                          If box.Text = path Then Return FileButton(f).CanSelect
+                                          box.Text = path
+                                          Return False
+                                      End Function,
+                                      Sub(f) FileButton(f).PerformClick())
+        ' The dialog form's owner is the FileDialog that the program reads its FileName from.
+        Dim got As String = CType(answer.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(answer), FileDialog).FileName
         Assert.True(got = path, "the file dialog gave the program " & got & " instead of " & path)
     End Sub
 
@@ -144,4 +146,20 @@ Public Module Dialogs
                      Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                  End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Runs open and answers the message box it shows with OK. Returns the exceptions that reached
+    ''' Application.ThreadException meanwhile (where Mono sends an exception thrown in a form's Load).
+    ''' </summary>
+    Public Function AnswerMessage(ByVal open As Action) As List(Of Exception)
+        Dim thrown As New List(Of Exception)
+        Dim onThrow As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown.Add(e.Exception)
+        AddHandler Application.ThreadException, onThrow
+        Try
+            OnDialog(open, Function(f) True, Sub(f) Descendants(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick())
+        Finally
+            RemoveHandler Application.ThreadException, onThrow
+        End Try
+        Return thrown
+    End Function
 End Module

@@ -113,23 +113,11 @@ Public Class StartButtonTests
     Public Sub OpeningWithoutTheProgramFileOrItsSavedCopiesClosesTheFormWithoutFailing()
         Dim cc3 As String = Unix(AppPaths.FichierCC3)
         File.Move(cc3, cc3 & ".away")
-        Dim failures As New List(Of Exception)
-        Dim onFailure As Threading.ThreadExceptionEventHandler = Sub(o, e) failures.Add(e.Exception)
-        Dim answer As New Timer With {.Interval = 50}
-        AddHandler answer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms
-                                        If f.GetType().FullName.StartsWith("System.Windows.Forms.") AndAlso f.Visible AndAlso f.Modal Then f.Close() : Return
-                                    Next
-                                End Sub
-        answer.Start()
-        AddHandler Application.ThreadException, onFailure
         Try
-            Dim form As My_WDP_Start_Button = Open()
+            Dim form As My_WDP_Start_Button = Nothing
+            Assert.Empty(AnswerMessage(Sub() form = Open()))
             Assert.False(form.Visible)
-            Assert.Empty(failures)
         Finally
-            answer.Stop()
-            RemoveHandler Application.ThreadException, onFailure
             File.Move(cc3 & ".away", cc3)
         End Try
     End Sub
