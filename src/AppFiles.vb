@@ -1,11 +1,12 @@
 ''' <summary>
-''' State of the Metro background tool: its two product files (ft, fv), the folder they are
-''' looked up in (fq), the picture being edited (fz) and its colour dialog (fp).
+''' State of the Metro background tool: its two product files (ConfigToolsFile holds the background
+''' picture resource, CustomizerFile its colour and opacity), the folder they are looked up in
+''' (InstallFolder), the picture being edited (BackgroundPicture) and its colour dialog (ColorPicker).
 ''' </summary>
 Public Module AppFiles
-    Public ft As String = String.Empty
-    Public fq As String = AppPaths.File_WDPC_Install
-    Public fv As String = String.Empty
-    Public fz As Bitmap
-    Public fp As New ColorDialog
+    Public ConfigToolsFile As String = String.Empty
+    Public InstallFolder As String = AppPaths.File_WDPC_Install
+    Public CustomizerFile As String = String.Empty
+    Public BackgroundPicture As Bitmap
+    Public ColorPicker As New ColorDialog
 End Module

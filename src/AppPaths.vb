@@ -174,8 +174,8 @@ Public Module AppPaths
     ''' </summary>
     Public Function UniversalHackFile(ByVal exeFile As String, ByVal resourceId As String, ByVal tempFolder As String, ByVal flag As Boolean) As String
         Dim res As New ResourceBuilder(New ResourceId(2UI), New ResourceId(CUInt(resourceId)), 0)
-        res.__n2d2daf27506331345f230ddf(exeFile)
-        Dim dib As Byte() = res.nq
+        res.LoadFromFile(exeFile)
+        Dim dib As Byte() = res.Data
         Dim headerSize As Integer = BitConverter.ToInt32(dib, 0)
         Dim bitCount As Integer = BitConverter.ToInt16(dib, 14)
         Dim colours As Integer = BitConverter.ToInt32(dib, 32)

@@ -38,12 +38,12 @@ Public Class [My_WDP_Metro_background]
     Private Sub My_WDP_Metro_background_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' At 795 wide, SettingsGroup is cut off, since it starts at x 792 in the 1125-wide layout.
         Me.Size = New System.Drawing.Size(795, 542)
-        ' Only when AppFiles.ft names no existing file are both executables looked up in
-        ' AppFiles.fq, and both must be there.
-        If Not (System.IO.File.Exists(AppFiles.ft)) Then
-            If (System.IO.File.Exists(AppFiles.fq & "My_WPD_Config_Tools.exe") And System.IO.File.Exists(AppFiles.fq & "My_WDP_Customizer.exe")) Then
-                AppFiles.ft = AppFiles.fq & "My_WPD_Config_Tools.exe"
-                AppFiles.fv = AppFiles.fq & "My_WDP_Customizer.exe"
+        ' Only when AppFiles.ConfigToolsFile names no existing file are both executables looked up in
+        ' AppFiles.InstallFolder, and both must be there.
+        If Not (System.IO.File.Exists(AppFiles.ConfigToolsFile)) Then
+            If (System.IO.File.Exists(AppFiles.InstallFolder & "My_WPD_Config_Tools.exe") And System.IO.File.Exists(AppFiles.InstallFolder & "My_WDP_Customizer.exe")) Then
+                AppFiles.ConfigToolsFile = AppFiles.InstallFolder & "My_WPD_Config_Tools.exe"
+                AppFiles.CustomizerFile = AppFiles.InstallFolder & "My_WDP_Customizer.exe"
             Else
                 MsgBox("error, can't work if you do not install my app", MsgBoxStyle.OkOnly)
                 ' Close inside Load does not end Load, so Exit Sub is needed to skip the file work
@@ -68,21 +68,21 @@ Public Class [My_WDP_Metro_background]
 
         'get the background img path from the sys dir
         AppPaths.ClearTemp(String.Empty)
-        Dim A1 As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), CUShort(0))
-        A1.__n2d2daf27506331345f230ddf(AppFiles.ft)
+        Dim BackgroundResource As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), 0)
+        BackgroundResource.LoadFromFile(AppFiles.ConfigToolsFile)
 
         ' Image.FromFile keeps its file locked until the image is disposed, and File.Copy throws
         ' when the target exists. The time of day with ':' and '.' removed keeps names apart, e.g.
         ' 14:05:09.1234567 becomes 1405091234567.
         Dim Temp_File_Name As String = Temp_File & Localizer.jc(137640378) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
-        System.IO.File.WriteAllBytes(Temp_File_Name, A1.nq)
+        System.IO.File.WriteAllBytes(Temp_File_Name, BackgroundResource.Data)
 
-        AppFiles.fz = CType(Image.FromFile(Temp_File_Name), Bitmap)
-        PreviewBox.Image = UniversalRedimBMP(AppFiles.fz, 400, 200)
+        AppFiles.BackgroundPicture = CType(Image.FromFile(Temp_File_Name), Bitmap)
+        PreviewBox.Image = UniversalRedimBMP(AppFiles.BackgroundPicture, 400, 200)
 
         'create a temp name
         Dim Temp_Picname As String = Temp_File & Localizer.jc(137633793) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
-        System.IO.File.Copy(AppFiles.fv, Temp_Picname)
+        System.IO.File.Copy(AppFiles.CustomizerFile, Temp_Picname)
 
         'get the Background color design 
         If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
@@ -203,10 +203,10 @@ Public Class [My_WDP_Metro_background]
                 Dim checkTempFiles2 As String = Temp_File & "\SeriesCustom" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
                 Dim OverlayTempFiles As String = Temp_File & "\OverlayImage2" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
                 ' Adding Extra Options to the Background Generator
-                If Not (System.IO.File.Exists(AppFiles.ft & ".bak")) Then
-                    System.IO.File.Copy(AppFiles.ft, AppFiles.ft & ".bak")
+                If Not (System.IO.File.Exists(AppFiles.ConfigToolsFile & ".bak")) Then
+                    System.IO.File.Copy(AppFiles.ConfigToolsFile, AppFiles.ConfigToolsFile & ".bak")
                 End If
-                System.IO.File.Copy(AppFiles.ft, OverlayTempFiles)
+                System.IO.File.Copy(AppFiles.ConfigToolsFile, OverlayTempFiles)
                 Try
                     checkTempFiles = Temp_File & "\Background_ImageCustom" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
                     checkTempFiles2 = Temp_File & "\SeriesCustom" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
@@ -220,7 +220,7 @@ Public Class [My_WDP_Metro_background]
                         ' 1.05 = 1512. That is under 1920, so the canvas becomes 1920*1.08 =
                         ' 2073.6, rounded to 2074 wide. The canvas is always twice the screen
                         ' height, one band per screen.
-                        Dim rResolutionWall As Int64 = CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.fz.Height) * AppFiles.fz.Width * 1.05)
+                        Dim rResolutionWall As Int64 = CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.BackgroundPicture.Height) * AppFiles.BackgroundPicture.Width * 1.05)
                         Dim rResolutionWallr As Long = CLng(rResolutionWall / 1)
                         If (rResolutionWallr < System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) Then
                             myfond = New Bitmap(CInt((CLng(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width * 1.08)) / 1), System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2, Drawing.Imaging.PixelFormat.Format32bppPArgb)
@@ -228,7 +228,7 @@ Public Class [My_WDP_Metro_background]
                             ' Wider pictures set the canvas to the scaled width plus 8%. A
                             ' 2400x1200 picture on a 1080 screen gives 2160 * 1.08 = 2332.8,
                             ' rounded to 2333.
-                            Dim dimr As Integer = CInt((CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.fz.Height) * AppFiles.fz.Width * 1.08)) / 1)
+                            Dim dimr As Integer = CInt((CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.BackgroundPicture.Height) * AppFiles.BackgroundPicture.Width * 1.08)) / 1)
                             myfond = New Bitmap(dimr, System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2, Drawing.Imaging.PixelFormat.Format32bppPArgb)
                         End If
                         myfond.SetResolution(96, 96)
@@ -306,8 +306,8 @@ Public Class [My_WDP_Metro_background]
                         rDsk = rDsk + rDskT
 
                         ' rDsk is passed as the height together with the canvas width. The strips
-                        ' below are cut from the AppFiles.fz that results.
-                        AppFiles.fz = CType(UniversalRedimBMP(AppFiles.fz, myfond.Width, rDsk), Bitmap)
+                        ' below are cut from the AppFiles.BackgroundPicture that results.
+                        AppFiles.BackgroundPicture = CType(UniversalRedimBMP(AppFiles.BackgroundPicture, myfond.Width, rDsk), Bitmap)
 
                         'save
                         Dim FondFichier As String = Temp_File & "\Back_pattern" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
@@ -323,20 +323,20 @@ Public Class [My_WDP_Metro_background]
                         g3.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.High
 
                         'dessin de mon image
-                        Dim fgpic1 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, 0, AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * caCal) \ 1))
+                        Dim fgpic1 As System.Drawing.Image = UniversalRedimBMP(AppFiles.BackgroundPicture, 0, 0, AppFiles.BackgroundPicture.Width, CInt(CLng(AppFiles.BackgroundPicture.Height * caCal) \ 1))
                         ' The second strip's top is the height minus its own height, so it always
                         ' ends at the picture's bottom edge. With a 1126-row picture and caCal
                         ' 0.288, the first strip is 324.288 rounded to 324 and the second is
                         ' 801.712 rounded to 802, starting at row 324.
-                        Dim fgpic2 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, CInt(AppFiles.fz.Height - CLng(AppFiles.fz.Height * (1 - caCal)) \ 1), AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * (1 - caCal)) \ 1))
+                        Dim fgpic2 As System.Drawing.Image = UniversalRedimBMP(AppFiles.BackgroundPicture, 0, CInt(AppFiles.BackgroundPicture.Height - CLng(AppFiles.BackgroundPicture.Height * (1 - caCal)) \ 1), AppFiles.BackgroundPicture.Width, CInt(CLng(AppFiles.BackgroundPicture.Height * (1 - caCal)) \ 1))
 
                         'draw the multiple screen
-                        g3.DrawImage(fgpic1, New Rectangle(0, CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - CLng(AppFiles.fz.Height * caCal) \ 1), AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * caCal) \ 1)))
+                        g3.DrawImage(fgpic1, New Rectangle(0, CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - CLng(AppFiles.BackgroundPicture.Height * caCal) \ 1), AppFiles.BackgroundPicture.Width, CInt(CLng(AppFiles.BackgroundPicture.Height * caCal) \ 1)))
 
                         ' With the numbers above on a 1080 screen, the first strip lands at y 1080
                         ' - 324 = 756, ending at the bottom of the first screen. The second lands
                         ' at y 2160 - 802 = 1358, ending at the canvas bottom.
-                        g3.DrawImage(fgpic2, New Rectangle(0, CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2 - CLng(AppFiles.fz.Height * (1 - caCal)) \ 1), AppFiles.fz.Width, CInt(CLng(AppFiles.fz.Height * (1 - caCal)) \ 1)))
+                        g3.DrawImage(fgpic2, New Rectangle(0, CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2 - CLng(AppFiles.BackgroundPicture.Height * (1 - caCal)) \ 1), AppFiles.BackgroundPicture.Width, CInt(CLng(AppFiles.BackgroundPicture.Height * (1 - caCal)) \ 1)))
                         g3.Flush()
                         g3.Dispose()
 
@@ -344,10 +344,10 @@ Public Class [My_WDP_Metro_background]
                         newImage.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
                         'charge mon image de sortie
 
-                        AppFiles.fz = CType(System.Drawing.Image.FromFile(checkTempFiles), System.Drawing.Bitmap)
+                        AppFiles.BackgroundPicture = CType(System.Drawing.Image.FromFile(checkTempFiles), System.Drawing.Bitmap)
 
                     ElseIf (ExtraOptionCheckBox.Checked And Not (FirstCheckBox.Checked)) Then
-                        Dim rResolutionWall As Int64 = CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.fz.Height) * AppFiles.fz.Width) \ 1
+                        Dim rResolutionWall As Int64 = CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.BackgroundPicture.Height) * AppFiles.BackgroundPicture.Width) \ 1
                         Dim myfond As Bitmap
                         If (rResolutionWall < System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) Then
                             ' The canvas adds a left margin of 80 + OffsetTrackBar.Value. The
@@ -356,7 +356,7 @@ Public Class [My_WDP_Metro_background]
                             ' down.
                             myfond = New Bitmap(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width + (80 + OffsetTrackBar.Value), System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2, Drawing.Imaging.PixelFormat.Format32bppPArgb)
                         Else
-                            Dim dimr As Integer = CInt(((CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.fz.Height) * AppFiles.fz.Width)) \ 1) + (80 + OffsetTrackBar.Value))
+                            Dim dimr As Integer = CInt(((CLng((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / AppFiles.BackgroundPicture.Height) * AppFiles.BackgroundPicture.Width)) \ 1) + (80 + OffsetTrackBar.Value))
                             myfond = New Bitmap(dimr, System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2, Drawing.Imaging.PixelFormat.Format32bppPArgb)
                         End If
                         myfond.SetResolution(96, 96)
@@ -509,7 +509,7 @@ Public Class [My_WDP_Metro_background]
 
 
                         'perfom my background positions if BG is src or if is checked down
-                        AppFiles.fz = CType(UniversalRedimBMP(AppFiles.fz, myfond.Width - (80 + OffsetTrackBar.Value), System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height), Bitmap)
+                        AppFiles.BackgroundPicture = CType(UniversalRedimBMP(AppFiles.BackgroundPicture, myfond.Width - (80 + OffsetTrackBar.Value), System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height), Bitmap)
 
                         'save
                         Dim FondFichier As String = Temp_File & "\Back_pattern" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
@@ -525,18 +525,18 @@ Public Class [My_WDP_Metro_background]
                         g3.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.High
 
                         'dessin de mon image
-                        Dim fgpic1 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, 0, AppFiles.fz.Width, AppFiles.fz.Height - (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - rDsk))
-                        ' The top strip's height is fz.Height - (H - rDsk). Take a 1080-row fz,
-                        ' Dsk 4 at 1080 and both sliders at 0: rDsk is 226 + 166 = 392, so the top
+                        Dim fgpic1 As System.Drawing.Image = UniversalRedimBMP(AppFiles.BackgroundPicture, 0, 0, AppFiles.BackgroundPicture.Width, AppFiles.BackgroundPicture.Height - (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - rDsk))
+                        ' The top strip's height is BackgroundPicture.Height - (H - rDsk). Take a 1080-row
+                        ' picture, Dsk 4 at 1080 and both sliders at 0: rDsk is 226 + 166 = 392, so the top
                         ' strip is 392 rows and this one takes the remaining 688.
-                        Dim fgpic2 As System.Drawing.Image = UniversalRedimBMP(AppFiles.fz, 0, fgpic1.Height, AppFiles.fz.Width, AppFiles.fz.Height - fgpic1.Height)
+                        Dim fgpic2 As System.Drawing.Image = UniversalRedimBMP(AppFiles.BackgroundPicture, 0, fgpic1.Height, AppFiles.BackgroundPicture.Width, AppFiles.BackgroundPicture.Height - fgpic1.Height)
 
                         'draw the multiple screen
-                        g3.DrawImage(fgpic1, New Rectangle(80 + OffsetTrackBar.Value, System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - fgpic1.Height, AppFiles.fz.Width, fgpic1.Height))
+                        g3.DrawImage(fgpic1, New Rectangle(80 + OffsetTrackBar.Value, System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - fgpic1.Height, AppFiles.BackgroundPicture.Width, fgpic1.Height))
                         ' With those numbers, the first strip sits at y 1080 - 392 = 688, ending
                         ' at the first screen's bottom. This one sits at y 2160 - 738 = 1422,
                         ' ending 50 rows above the canvas bottom.
-                        g3.DrawImage(fgpic2, New Rectangle(80 + OffsetTrackBar.Value, (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2) - (fgpic2.Height + 50), AppFiles.fz.Width, fgpic2.Height))
+                        g3.DrawImage(fgpic2, New Rectangle(80 + OffsetTrackBar.Value, (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height * 2) - (fgpic2.Height + 50), AppFiles.BackgroundPicture.Width, fgpic2.Height))
                         g3.Flush()
                         g3.Dispose()
 
@@ -544,33 +544,33 @@ Public Class [My_WDP_Metro_background]
                         newImage.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
                         'charge mon image de sortie
 
-                        AppFiles.fz = CType(System.Drawing.Image.FromFile(checkTempFiles), System.Drawing.Bitmap)
+                        AppFiles.BackgroundPicture = CType(System.Drawing.Image.FromFile(checkTempFiles), System.Drawing.Bitmap)
 
                         'save in a classic way
                     Else
                         ' Reached whenever ExtraOptionCheckBox is unchecked. The picture is then
                         ' saved with no layout.
-                        AppFiles.fz.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
+                        AppFiles.BackgroundPicture.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
                     End If
                 Catch
-                    ' Any failure in the layout falls back to saving AppFiles.fz as it stands at
+                    ' Any failure in the layout falls back to saving AppFiles.BackgroundPicture as it stands at
                     ' that moment, under a new timestamped name.
                     checkTempFiles = Temp_File & "\Background_ImageCustom" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
-                    AppFiles.fz.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
+                    AppFiles.BackgroundPicture.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
                 End Try
                 WorkProgress.Value += 1
                 Application.DoEvents()
-                Dim A1 As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), CUShort(0))
+                Dim BackgroundResource As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), 0)
                 Try
-                    A1.AjouterDeltaBytes(System.IO.File.ReadAllBytes(checkTempFiles))
+                    BackgroundResource.AjouterDeltaBytes(System.IO.File.ReadAllBytes(checkTempFiles))
                     'background image
-                    A1.AjouterPositions(New ResourceId(5231UI))
-                    A1.AjouterDeltaFile(OverlayTempFiles)
-                    A1.AjouterPositions(New ResourceId(5232UI))
-                    A1.AjouterDeltaFile(OverlayTempFiles)
+                    BackgroundResource.AjouterPositions(New ResourceId(5231UI))
+                    BackgroundResource.AjouterDeltaFile(OverlayTempFiles)
+                    BackgroundResource.AjouterPositions(New ResourceId(5232UI))
+                    BackgroundResource.AjouterDeltaFile(OverlayTempFiles)
                     FileCleaner.PatchFichier(OverlayTempFiles)
 
-                    AppPaths.ReplaceFile(AppFiles.ft, OverlayTempFiles, Temp_File, Localizer.jc(137631812))
+                    AppPaths.ReplaceFile(AppFiles.ConfigToolsFile, OverlayTempFiles, Temp_File, Localizer.jc(137631812))
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 End Try
@@ -582,10 +582,10 @@ Public Class [My_WDP_Metro_background]
             Dim tempFaqs As String = Temp_File & Localizer.jc(137633793) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
             ' This part runs on every Apply, so this .bak copy exists after the first Apply
             ' whatever options were set.
-            If Not System.IO.File.Exists(AppFiles.fv & ".bak") Then
-                System.IO.File.Copy(AppFiles.fv, AppFiles.fv & ".bak")
+            If Not System.IO.File.Exists(AppFiles.CustomizerFile & ".bak") Then
+                System.IO.File.Copy(AppFiles.CustomizerFile, AppFiles.CustomizerFile & ".bak")
             End If
-            System.IO.File.Copy(AppFiles.fv, tempFaqs)
+            System.IO.File.Copy(AppFiles.CustomizerFile, tempFaqs)
 
             If (System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640847))) Then
                 ' Each call passes the value read at Load (prevcolor, prevntrack) followed by the
@@ -605,7 +605,7 @@ Public Class [My_WDP_Metro_background]
             End If
 
             FileCleaner.PatchFichier(tempFaqs)
-            AppPaths.ReplaceFile(AppFiles.fv, tempFaqs, Temp_File, Localizer.jc(137631812))
+            AppPaths.ReplaceFile(AppFiles.CustomizerFile, tempFaqs, Temp_File, Localizer.jc(137631812))
             'update name theme
             prevcolor = prev
             ' Like prevcolor = prev just above, this makes both pairs hold the values now written.
@@ -630,10 +630,10 @@ Public Class [My_WDP_Metro_background]
         ' The dialog opens on prev, the last color chosen. Cancel keeps prev but still resets
         ' ApplyButton to the apply label.
         Dim couLorEn As System.Drawing.Color = AppPaths.ConvHexToColor(prev)
-        AppFiles.fp.Color = couLorEn
-        If AppFiles.fp.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ColorSwatch.BackColor = AppFiles.fp.Color
-            prev = AppPaths.ConvIntToHex(AppFiles.fp.Color)
+        AppFiles.ColorPicker.Color = couLorEn
+        If AppFiles.ColorPicker.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ColorSwatch.BackColor = AppFiles.ColorPicker.Color
+            prev = AppPaths.ConvIntToHex(AppFiles.ColorPicker.Color)
         End If
         ApplyButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137630419), Launcher.FichierLang, "a) FULLSCREEN NO BORDER")
         ApplyButton.Enabled = True
@@ -649,8 +649,8 @@ Public Class [My_WDP_Metro_background]
             ' tools stays True for the rest of the form's life, so every later Apply rebuilds the
             ' wallpaper too.
             tools = True
-            AppFiles.fz = CType(Image.FromFile(ofd.FileName), Bitmap)
-            PreviewBox.Image = UniversalRedimBMP(AppFiles.fz, 400, 200)
+            AppFiles.BackgroundPicture = CType(Image.FromFile(ofd.FileName), Bitmap)
+            PreviewBox.Image = UniversalRedimBMP(AppFiles.BackgroundPicture, 400, 200)
             ApplyButton.Text = Launcher.LireMultiLang_Text(Localizer.jc(137629832), Localizer.jc(137630419), Launcher.FichierLang, "a) FULLSCREEN NO BORDER")
             ApplyButton.Enabled = True
         End If
@@ -698,10 +698,10 @@ Public Class [My_WDP_Metro_background]
 
             'has to do and apply the defautl desing
             'The color for both File
-            If System.IO.File.Exists(AppFiles.fv & ".bak") Then
-                ' Skipped when no .bak exists. For AppFiles.fv that means Apply never ran; for
-                ' AppFiles.ft, Apply never ran with a chosen picture.
-                AppPaths.ReplaceFile(AppFiles.fv, AppFiles.fv & ".bak", Temp_File, Localizer.jc(137631812))
+            If System.IO.File.Exists(AppFiles.CustomizerFile & ".bak") Then
+                ' Skipped when no .bak exists. For AppFiles.CustomizerFile that means Apply never ran; for
+                ' AppFiles.ConfigToolsFile, Apply never ran with a chosen picture.
+                AppPaths.ReplaceFile(AppFiles.CustomizerFile, AppFiles.CustomizerFile & ".bak", Temp_File, Localizer.jc(137631812))
             End If
             If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137628064)) Then
                 AppPaths.RunProcess(AppPaths.DossierWindowsXXX & Localizer.jc(137631939), Localizer.jc(137631963) & AppPaths.DossierWindowsXXX & Localizer.jc(137628064), True)
@@ -711,8 +711,8 @@ Public Class [My_WDP_Metro_background]
             End If
 
 
-            If System.IO.File.Exists(AppFiles.ft & ".bak") Then
-                AppPaths.ReplaceFile(AppFiles.ft, AppFiles.ft & ".bak", Temp_File, Localizer.jc(137631812))
+            If System.IO.File.Exists(AppFiles.ConfigToolsFile & ".bak") Then
+                AppPaths.ReplaceFile(AppFiles.ConfigToolsFile, AppFiles.ConfigToolsFile & ".bak", Temp_File, Localizer.jc(137631812))
             End If
 
             'update
@@ -723,18 +723,18 @@ Public Class [My_WDP_Metro_background]
 
 
             'get the background img path from the sys dir
-            Dim A1 As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), CUShort(0))
-            A1.__n2d2daf27506331345f230ddf(AppFiles.ft)
+            Dim BackgroundResource As New ResourceBuilder(New ResourceId(Localizer.jc(137640372)), New ResourceId(5231UI), 0)
+            BackgroundResource.LoadFromFile(AppFiles.ConfigToolsFile)
 
             Dim Temp_File_Name As String = Temp_File & Localizer.jc(137640378) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
-            System.IO.File.WriteAllBytes(Temp_File_Name, A1.nq)
+            System.IO.File.WriteAllBytes(Temp_File_Name, BackgroundResource.Data)
 
-            AppFiles.fz = CType(Image.FromFile(Temp_File_Name), Bitmap)
-            PreviewBox.Image = UniversalRedimBMP(AppFiles.fz, 400, 200)
+            AppFiles.BackgroundPicture = CType(Image.FromFile(Temp_File_Name), Bitmap)
+            PreviewBox.Image = UniversalRedimBMP(AppFiles.BackgroundPicture, 400, 200)
 
             'create a temp name
             Dim Temp_Picname As String = Temp_File & Localizer.jc(137633793) & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
-            System.IO.File.Copy(AppFiles.fv, Temp_Picname)
+            System.IO.File.Copy(AppFiles.CustomizerFile, Temp_Picname)
 
             'get the Background color design 
             If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then

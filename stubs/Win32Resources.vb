@@ -143,11 +143,11 @@ Public Class ResourceBuilder
     End Sub
 
     ''' <summary>Loads this resource's data from the file.</summary>
-    Public Sub __n2d2daf27506331345f230ddf(ByVal file As String)
+    Public Sub LoadFromFile(ByVal file As String)
         _data = PeResources.GetData(file, _type, _name, _lang)
     End Sub
 
-    Public ReadOnly Property nq As Byte()
+    Public ReadOnly Property Data As Byte()
         Get
             Return _data
         End Get
