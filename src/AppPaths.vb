@@ -22,8 +22,8 @@ Public Module AppPaths
 
     Private ReadOnly TempFolders As String() = {"\My_WDPL_Temp", "\Temp_Button_WDP_Custom", "\WDP_MetroResources_File", "\My_Wdp"}
 
-    <DllImport("kernel32.dll")>
-    Private Function TerminateProcess(ByVal handle As IntPtr, ByVal exitCode As UInteger) As Boolean
+    <DllImport("kernel32.dll", EntryPoint:="TerminateProcess")>
+    Private Function Win32TerminateProcess(ByVal handle As IntPtr, ByVal exitCode As UInteger) As Boolean
     End Function
 
     ''' <summary>
@@ -49,15 +49,15 @@ Public Module AppPaths
     End Sub
 
     ''' <summary>Readies a progress bar, check box, track bar or list view for the black glass background.</summary>
-    Public Sub PB_mGradientProgressBar(ByVal ctrl As Control)
+    Public Sub PrepareForGlass(ByVal ctrl As Control)
         ctrl.BackColor = Color.Black
         ctrl.ForeColor = Color.White
     End Sub
 
     ''' <summary>Ends the process whose handle it gets, with that exit code.</summary>
-    Public Sub SendMessage(ByVal handle As IntPtr, ByVal exitCode As UInteger)
+    Public Sub TerminateProcess(ByVal handle As IntPtr, ByVal exitCode As UInteger)
         If Environment.OSVersion.Platform = PlatformID.Win32NT Then
-            TerminateProcess(handle, exitCode)
+            Win32TerminateProcess(handle, exitCode)
             Return
         End If
         For Each p As Process In Process.GetProcesses()
@@ -92,14 +92,14 @@ Public Module AppPaths
     End Sub
 
     ''' <summary>Reads count bytes at byte offset, as hex text; defaultValue when the file is shorter.</summary>
-    Public Function CovertRGB_HEX(ByVal file As String, ByVal offset As Integer, ByVal defaultValue As Long, ByVal count As Integer) As String
+    Public Function ReadHexBytes(ByVal file As String, ByVal offset As Integer, ByVal defaultValue As Long, ByVal count As Integer) As String
         Dim data As Byte() = IO.File.ReadAllBytes(file)
         If offset + count > data.Length Then Return Hex(defaultValue).PadLeft(count * 2, "0"c)
         Return BitConverter.ToString(data, offset, count).Replace("-", String.Empty)
     End Function
 
     ''' <summary>Writes the last count bytes of newValue, high byte first, at byte offset (oldValue is what the callers read there before).</summary>
-    Public Sub WriteXML_WDP(ByVal file As String, ByVal offset As Integer, ByVal oldValue As Long, ByVal newValue As Long, ByVal count As Integer)
+    Public Sub WriteBytes(ByVal file As String, ByVal offset As Integer, ByVal oldValue As Long, ByVal newValue As Long, ByVal count As Integer)
         Using s As New IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Write)
             s.Position = offset
             For i As Integer = count - 1 To 0 Step -1

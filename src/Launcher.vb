@@ -53,8 +53,8 @@ Public Class Launcher
         ' example, culture fr-FR gives "<install>\My_WDPL_Temp\fr-FR%MyTemp_WDPC%".
         AppPaths.File_WDPC_TempCopy = AppPaths.File_WDPC_Install & "\My_WDPL_Temp\" & My.Computer.Info.InstalledUICulture.Name & "%MyTemp_WDPC%"
         My7Orb_LoadMultiLang()
-        AppPaths.PB_mGradientProgressBar(ProgressBar1)
-        AppPaths.PB_mGradientProgressBar(CheckBox1)
+        AppPaths.PrepareForGlass(ProgressBar1)
+        AppPaths.PrepareForGlass(CheckBox1)
 
         ' Margins of -1 on every side are the DWM convention for extending glass across the whole
         ' client area.
@@ -111,12 +111,12 @@ Public Class Launcher
 
     Public Sub RemoveWaterMark(Optional ByVal Restore As Boolean = False)
 
-        ' Each running process of this name is asked to close, and the loop pumps messages until
+        ' Each running process of this name is terminated, and the loop pumps messages until
         ' it has exited, so the file below is not in use when it is replaced. The wait has no
         ' timeout, so a process that never exits keeps the loop running.
         For Each Proc As Process In Process.GetProcessesByName("JupiterShell")
 
-            AppPaths.SendMessage(Proc.Handle, 1UI)
+            AppPaths.TerminateProcess(Proc.Handle, 1UI)
             While Proc.HasExited = False
                 Application.DoEvents()
             End While
@@ -165,7 +165,7 @@ Public Class Launcher
             MyResources.SetBinaryString(62001US, "No")
             MyResources.AppendResToBinaryFile(WDPLDestCustoCopy)
 
-            FileCleaner.PatchFichier(WDPLDestCustoCopy)
+            PeChecksum.PatchFichier(WDPLDestCustoCopy)
             AppPaths.ReplaceFile(AppPaths.File_WDPC_TempCopy, WDPLDestCustoCopy, TempDir, "_Old.dll_")
 
         ElseIf IO.File.Exists(AppPaths.File_WDPC_TempCopy & "_Default.dll_") = True Then

@@ -37,8 +37,8 @@ Public Class My_WDP_Metro_ColorSet
             End If
         End If
 
-        AppPaths.PB_mGradientProgressBar(TrackBar1)
-        AppPaths.PB_mGradientProgressBar(ProgressBar1)
+        AppPaths.PrepareForGlass(TrackBar1)
+        AppPaths.PrepareForGlass(ProgressBar1)
 
         If AeroGlass.HasGlass() Then
             ' The glass frame extends to one pixel inside each edge of Panel2.
@@ -47,7 +47,7 @@ Public Class My_WDP_Metro_ColorSet
 
         ' Leftover temp files are cleared before new swatch images are written.
         AppPaths.ClearTemp(String.Empty)
-        AppPaths.PB_mGradientProgressBar(ListView1)
+        AppPaths.PrepareForGlass(ListView1)
         LoadMetroColorSet_Image(ListView1, ImageList1, String.Empty)
         If IO.File.Exists(AppPaths.DossierWDMetro & "\WDMetro_ColorSet.xml") Then
             LoadMetroColorSet_Image(ListView1, ImageList1, AppPaths.DossierWDMetro & "\WDMetro_ColorSet.xml")
@@ -115,7 +115,7 @@ Public Class My_WDP_Metro_ColorSet
                 ' The same value fills columns 5 and 6: column 5 keeps the value as loaded, column
                 ' 6 is the one the user edits. Column 7 keeps only its last two characters, the
                 ' alpha.
-                Dim ColorX As String = AppPaths.CovertRGB_HEX(WDMetroColorSet_XMLFile_Temp, CInt(iter_author.Current.TypedValue), AppPaths.ConvHexToInt("#FFFFFF"), 4)
+                Dim ColorX As String = AppPaths.ReadHexBytes(WDMetroColorSet_XMLFile_Temp, CInt(iter_author.Current.TypedValue), AppPaths.ConvHexToInt("#FFFFFF"), 4)
                 LiItems.SubItems.Add(ColorX)
                 LiItems.SubItems.Add(ColorX)
                 LiItems.SubItems.Add(ColorX.Substring((ColorX.Length - 2), 2))
@@ -325,7 +325,7 @@ forceExitURL_1:
         System.Windows.Forms.Application.DoEvents()
         '#### KILL EXPLORER FOR AVOID MSG ERROR WHILE EDIT CONF FILE
         For Each p As Process In Process.GetProcessesByName("explorer")
-            AppPaths.SendMessage(p.Handle, 1UI)
+            AppPaths.TerminateProcess(p.Handle, 1UI)
             ' Each process must have exited before the next one is handled and before the file is
             ' touched. DoEvents keeps the window responsive meanwhile.
             Do Until p.HasExited = True
@@ -353,9 +353,9 @@ forceExitURL_1:
             item.SubItems(6).Text = Traitement_Rinitialisation & item.SubItems(7).Text
             ' Only a full eight-character value is written. Any other length leaves that entry
             ' unchanged in the patched file.
-            If item.SubItems(6).Text.Length = 8 Then AppPaths.WriteXML_WDP(WDMetroColorSet_XMLFile_Temp, CInt(item.SubItems(1).Text), AppPaths.ConvHexToInt(item.SubItems(5).Text), AppPaths.ConvHexToInt(item.SubItems(6).Text), 4)
+            If item.SubItems(6).Text.Length = 8 Then AppPaths.WriteBytes(WDMetroColorSet_XMLFile_Temp, CInt(item.SubItems(1).Text), AppPaths.ConvHexToInt(item.SubItems(5).Text), AppPaths.ConvHexToInt(item.SubItems(6).Text), 4)
         Next
-        FileCleaner.PatchFichier(WDMetroColorSet_XMLFile_Temp)
+        PeChecksum.PatchFichier(WDMetroColorSet_XMLFile_Temp)
         ' The patched working copy replaces FichierPalImg. The backup made above is what Restore
         ' uses later.
         AppPaths.ReplaceFile(AppPaths.FichierPalImg, WDMetroColorSet_XMLFile_Temp, WDMetroColorSet_Temp, "PhotoMetroFix.xml")
@@ -564,7 +564,7 @@ exitimg52_1_img_2:
         Me.Cursor = Cursors.WaitCursor
         '#### KILL EXPLORER FOR AVOID MSG ERROR WHILE EDIT CONF FILE
         For Each p As Process In Process.GetProcessesByName("explorer")
-            AppPaths.SendMessage(p.Handle, 1UI)
+            AppPaths.TerminateProcess(p.Handle, 1UI)
             Do Until p.HasExited = True
                 System.Windows.Forms.Application.DoEvents()
             Loop

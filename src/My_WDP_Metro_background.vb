@@ -53,14 +53,14 @@ Public Class [My_WDP_Metro_background]
             End If
         End If
 
-        AppPaths.PB_mGradientProgressBar(BrightnessTrackBar)
-        AppPaths.PB_mGradientProgressBar(ValueTrackBar)
-        AppPaths.PB_mGradientProgressBar(ThirdTrackBar)
-        AppPaths.PB_mGradientProgressBar(OffsetTrackBar)
-        AppPaths.PB_mGradientProgressBar(ThirdCheckBox)
-        AppPaths.PB_mGradientProgressBar(ExtraOptionCheckBox)
-        AppPaths.PB_mGradientProgressBar(FirstCheckBox)
-        AppPaths.PB_mGradientProgressBar(WorkProgress)
+        AppPaths.PrepareForGlass(BrightnessTrackBar)
+        AppPaths.PrepareForGlass(ValueTrackBar)
+        AppPaths.PrepareForGlass(ThirdTrackBar)
+        AppPaths.PrepareForGlass(OffsetTrackBar)
+        AppPaths.PrepareForGlass(ThirdCheckBox)
+        AppPaths.PrepareForGlass(ExtraOptionCheckBox)
+        AppPaths.PrepareForGlass(FirstCheckBox)
+        AppPaths.PrepareForGlass(WorkProgress)
 
         If (AeroGlass.HasGlass()) Then
             AeroGlass.EnableAero(Me.Handle, New AeroGlass.DwmMargins(-1, -1, -1, -1))
@@ -86,9 +86,9 @@ Public Class [My_WDP_Metro_background]
 
         'get the Background color design 
         If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
-            prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
+            prevcolor = AppPaths.ReadHexBytes(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
         Else
-            prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 208488, AppPaths.ConvHexToInt("NOT"), 3)
+            prevcolor = AppPaths.ReadHexBytes(Temp_Picname, 208488, AppPaths.ConvHexToInt("NOT"), 3)
         End If
 
         prev = prevcolor
@@ -101,9 +101,9 @@ Public Class [My_WDP_Metro_background]
             ' fits BrightnessTrackBar's 0..100 range. The returned text must be hex digits,
             ' otherwise CInt("&H" & ...) throws InvalidCastException. The opacity is read 3
             ' positions after the color (618288 to 618291, 208488 to 208491).
-            prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            prevcal = CInt(100 - CInt("&H" & AppPaths.ReadHexBytes(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
         Else
-            prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 208491, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
+            prevcal = CInt(100 - CInt("&H" & AppPaths.ReadHexBytes(Temp_Picname, 208491, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
         End If
         prevntrack = prevcal
         BrightnessTrackBar.Value = CInt(prevcal / 1)
@@ -169,7 +169,7 @@ Public Class [My_WDP_Metro_background]
             ' process is waited on until HasExited. DoEvents keeps the form repainting meanwhile.
             For _Process_Index As Integer = 0 To UBound(_ProcessList)
                 _ProcessUnique = _ProcessList(_Process_Index)
-                AppPaths.SendMessage(_ProcessUnique.Handle, 1UI)
+                AppPaths.TerminateProcess(_ProcessUnique.Handle, 1UI)
                 While Not (_ProcessUnique.HasExited)
                     Application.DoEvents()
                 End While
@@ -568,7 +568,7 @@ Public Class [My_WDP_Metro_background]
                     BackgroundResource.AjouterDeltaFile(OverlayTempFiles)
                     BackgroundResource.AjouterPositions(New ResourceId(5232UI))
                     BackgroundResource.AjouterDeltaFile(OverlayTempFiles)
-                    FileCleaner.PatchFichier(OverlayTempFiles)
+                    PeChecksum.PatchFichier(OverlayTempFiles)
 
                     AppPaths.ReplaceFile(AppFiles.ConfigToolsFile, OverlayTempFiles, Temp_File, Localizer.jc(137631812))
                 Catch ex As Exception
@@ -595,16 +595,16 @@ Public Class [My_WDP_Metro_background]
                 ' Convert.ToString(x, 16) gives lowercase digits with no padding, so percents 94
                 ' to 100 produce a single digit: 97 gives 7.65, which rounds to 8 and is written
                 ' as "8".
-                AppPaths.WriteXML_WDP(tempFaqs, 618288, AppPaths.ConvHexToInt(prevcolor), AppPaths.ConvHexToInt(prev), 3)
+                AppPaths.WriteBytes(tempFaqs, 618288, AppPaths.ConvHexToInt(prevcolor), AppPaths.ConvHexToInt(prev), 3)
                 'update calulator opacity
-                AppPaths.WriteXML_WDP(tempFaqs, 618291, AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
+                AppPaths.WriteBytes(tempFaqs, 618291, AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
             Else
-                AppPaths.WriteXML_WDP(tempFaqs, 208488, AppPaths.ConvHexToInt(prevcolor), AppPaths.ConvHexToInt(prev), 3)
+                AppPaths.WriteBytes(tempFaqs, 208488, AppPaths.ConvHexToInt(prevcolor), AppPaths.ConvHexToInt(prev), 3)
                 'update calulator opacity
-                AppPaths.WriteXML_WDP(tempFaqs, 208491, AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
+                AppPaths.WriteBytes(tempFaqs, 208491, AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevntrack / 100)) * &HFF) \ 1, 16)), AppPaths.ConvHexToInt(Convert.ToString(CLng((1 - (prevcal / 100)) * &HFF) \ 1, 16)), 1)
             End If
 
-            FileCleaner.PatchFichier(tempFaqs)
+            PeChecksum.PatchFichier(tempFaqs)
             AppPaths.ReplaceFile(AppFiles.CustomizerFile, tempFaqs, Temp_File, Localizer.jc(137631812))
             'update name theme
             prevcolor = prev
@@ -689,7 +689,7 @@ Public Class [My_WDP_Metro_background]
             _ProcessList = Process.GetProcessesByName(Localizer.jc(137632132))
             For _Process_Index As Integer = 0 To UBound(_ProcessList)
                 _ProcessUnique = _ProcessList(_Process_Index)
-                AppPaths.SendMessage(_ProcessUnique.Handle, 1UI)
+                AppPaths.TerminateProcess(_ProcessUnique.Handle, 1UI)
                 While Not (_ProcessUnique.HasExited)
                     Application.DoEvents()
                 End While
@@ -738,9 +738,9 @@ Public Class [My_WDP_Metro_background]
 
             'get the Background color design 
             If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
-                prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
+                prevcolor = AppPaths.ReadHexBytes(Temp_Picname, 618288, AppPaths.ConvHexToInt("NOT"), 3)
             Else
-                prevcolor = AppPaths.CovertRGB_HEX(Temp_Picname, 208488, AppPaths.ConvHexToInt("NOT"), 3)
+                prevcolor = AppPaths.ReadHexBytes(Temp_Picname, 208488, AppPaths.ConvHexToInt("NOT"), 3)
             End If
 
             prev = prevcolor
@@ -748,9 +748,9 @@ Public Class [My_WDP_Metro_background]
 
             'get the cal width from down of the image
             If System.IO.File.Exists(AppPaths.DossierWindowsXXX & Localizer.jc(137640342)) Then
-                prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
+                prevcal = CInt(100 - CInt("&H" & AppPaths.ReadHexBytes(Temp_Picname, 618291, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
             Else
-                prevcal = CInt(100 - CInt("&H" & AppPaths.CovertRGB_HEX(Temp_Picname, 208491, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
+                prevcal = CInt(100 - CInt("&H" & AppPaths.ReadHexBytes(Temp_Picname, 208491, AppPaths.ConvHexToInt(Localizer.jc(137640043)), 1)) / &HFF * 100)
             End If
             prevntrack = prevcal
             BrightnessTrackBar.Value = CInt(prevcal / 1)

@@ -27,8 +27,8 @@ Public Class My_WDP_Start_Button
                 Return
             End If
         End If
-        PB_mGradientProgressBar(ProgressBar)
-        PB_mGradientProgressBar(ExtraFilesCheckBox)
+        PrepareForGlass(ProgressBar)
+        PrepareForGlass(ExtraFilesCheckBox)
         ' Margins of -1 on every side extend the glass frame over the whole client area. This runs
         ' only when DWM is available.
         If AeroGlass.HasGlass() = True Then
@@ -78,12 +78,12 @@ Public Class My_WDP_Start_Button
         ProgressBar.Value = 0
         Dim Vignette As ThumbnailFile
         Dim procArray() As Process
-        ' Each matching process is asked to close and then waited on until it exits. Messages are
+        ' Each matching process is terminated and then waited on until it exits. Messages are
         ' pumped meanwhile so the window keeps repainting.
         procArray = Process.GetProcessesByName("WDSB")
         Dim proc As Process
         For Each proc In procArray
-            SendMessage(proc.Handle, 1UI)
+            TerminateProcess(proc.Handle, 1UI)
             While proc.HasExited = False
                 Application.DoEvents()
             End While
@@ -365,13 +365,13 @@ Public Class My_WDP_Start_Button
             End Try
             ' Each patched temp copy is applied onto its target file, with ".bak" passed along.
             ' The order is FichierCC3, then FichierMain only when checked, then FichierBack.
-            FileCleaner.PatchFichier(DestFilePath)
+            PeChecksum.PatchFichier(DestFilePath)
             ReplaceFile(FichierCC3, DestFilePath, TempFolder, ".bak")
             If ExtraFilesCheckBox.Checked = True Then
-                FileCleaner.PatchFichier(RustineFilePath)
+                PeChecksum.PatchFichier(RustineFilePath)
                 ReplaceFile(FichierMain, RustineFilePath, TempFolder, ".bak")
             End If
-            FileCleaner.PatchFichier(RustineFilePathCC3)
+            PeChecksum.PatchFichier(RustineFilePathCC3)
             ReplaceFile(FichierBack, RustineFilePathCC3, TempFolder, ".bak")
         End With
         ClearTemp("")
@@ -505,7 +505,7 @@ Public Class My_WDP_Start_Button
         procArray = Process.GetProcessesByName("WDSB")
         Dim proc As Process
         For Each proc In procArray
-            SendMessage(proc.Handle, 1UI)
+            TerminateProcess(proc.Handle, 1UI)
             While proc.HasExited = False
                 Application.DoEvents()
             End While

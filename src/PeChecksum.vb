@@ -2,7 +2,7 @@
 ''' Makes a patched copy of a PE system file acceptable as a system file again by recomputing the
 ''' CheckSum field of its optional header (changing resources leaves the old checksum wrong).
 ''' </summary>
-Public Class FileCleaner
+Public Class PeChecksum
     ''' <summary>
     ''' Writes the standard PE checksum: the file summed as little-endian 16-bit words (an odd last
     ''' byte padded with zero) with the CheckSum field taken as zero, carries folded back into 16
