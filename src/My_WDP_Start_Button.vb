@@ -139,9 +139,9 @@ Public Class My_WDP_Start_Button
                 ClassAnimHacksAndDesignBMP.Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 106, 318)
                 Vignette = New ThumbnailFile(Tempfilename)
-                ' The thumbnail's MD5 is registered first. The handle and target file pairs that
+                ' The bitmap's data is registered first. The handle and target file pairs that
                 ' follow are added after it, so keep this order when adding a size.
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6808UI))
                 ' With the box unchecked, this size goes only into the copy of FichierCC3. With it
                 ' checked, the same image also goes to three handles in the copy of FichierMain.
@@ -164,7 +164,7 @@ Public Class My_WDP_Start_Button
                 UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 81, 243).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 81, 243)
                 Vignette = New ThumbnailFile(Tempfilename)
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6807UI))
                 .AjouterDeltaFile(DestFilePath)
                 If ExtraFilesCheckBox.Checked = True Then
@@ -185,7 +185,7 @@ Public Class My_WDP_Start_Button
                 UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 66, 198).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 66, 198)
                 Vignette = New ThumbnailFile(Tempfilename)
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6806UI))
                 .AjouterDeltaFile(DestFilePath)
                 If ExtraFilesCheckBox.Checked = True Then
@@ -206,7 +206,7 @@ Public Class My_WDP_Start_Button
                 UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 54, 162).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 54, 162)
                 Vignette = New ThumbnailFile(Tempfilename)
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6805UI))
                 .AjouterDeltaFile(DestFilePath)
                 If ExtraFilesCheckBox.Checked = True Then
@@ -230,7 +230,7 @@ Public Class My_WDP_Start_Button
                 UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 106, 318)
                 Vignette = New ThumbnailFile(Tempfilename)
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6812UI))
                 .AjouterDeltaFile(DestFilePath)
                 .AjouterPositions(New ResourceId(6804UI))
@@ -245,7 +245,7 @@ Public Class My_WDP_Start_Button
                 UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 81, 243)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 81, 243)
                 Vignette = New ThumbnailFile(Tempfilename)
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6811UI))
                 .AjouterDeltaFile(DestFilePath)
                 .AjouterPositions(New ResourceId(6803UI))
@@ -260,7 +260,7 @@ Public Class My_WDP_Start_Button
                 UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 66, 198)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 66, 198)
                 Vignette = New ThumbnailFile(Tempfilename)
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6810UI))
                 .AjouterDeltaFile(DestFilePath)
                 .AjouterPositions(New ResourceId(6802UI))
@@ -275,7 +275,7 @@ Public Class My_WDP_Start_Button
                 UniversalRedimBMP(UniversalRedimBMP(CType(ClassAnimHacksAndDesignBMP, Image), 54, 162)).Save(GdiPath(OutGoingTemp), System.Drawing.Imaging.ImageFormat.Png)
                 UniversalRedimBMP(OutGoingTemp, Tempfilename, 54, 162)
                 Vignette = New ThumbnailFile(Tempfilename)
-                .AjouterCorrectifXDelta(Vignette.GetMD5)
+                .AjouterCorrectifXDelta(Vignette.BitmapData)
                 .AjouterPositions(New ResourceId(6809UI))
                 .AjouterDeltaFile(DestFilePath)
                 .AjouterPositions(New ResourceId(6801UI))
@@ -286,7 +286,7 @@ Public Class My_WDP_Start_Button
             ' draws the first frame, so it picks out the first frame of the strip.
             Dim tempbmp As Image = UniversalRedimBMP(ClassAnimHacksAndDesignBMP, 20, 20, 66, 66)
             ' This builder feeds the copy of FichierBack. Unlike the block above, it takes the raw
-            ' PNG bytes rather than a thumbnail hash.
+            ' PNG bytes rather than the bitmap's data.
             Dim CorrectifOuvertureMenu As New ResourceBuilder(New ResourceId(""), New ResourceId(7214UI), 0)
             Try
                 ProgressBar.Value = ProgressBar.Value + 1

@@ -96,7 +96,7 @@ Public Class ThumbnailFile
         _data = b.Skip(14).ToArray()
     End Sub
 
-    Public ReadOnly Property GetMD5 As Byte()
+    Public ReadOnly Property BitmapData As Byte()
         Get
             Return _data
         End Get
