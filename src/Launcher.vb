@@ -42,7 +42,7 @@ Public Class Launcher
         My.Forms.My_WDP_Start_Button.Show()
     End Sub
 
-    Private Sub My_Archiver_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Launcher_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The default file may be found as given or relative to SourceDir; Load stops only when
         ' both are missing. Close does not end this handler, so the steps after it still run.
         If (Not IO.File.Exists(AppPaths.File_WDPC_Default)) AndAlso (Not IO.File.Exists(AppPaths.SourceDir & AppPaths.File_WDPC_Default)) Then
@@ -551,7 +551,7 @@ Public Class Launcher
     End Function
 
 #Region "MultiLangue OK !"
-    Private Sub test2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WriteLangTemplate(ByVal sender As System.Object, ByVal e As System.EventArgs)
         EcrireXML_Lang(".\control.xml", Panel1, "ZensaNorCustoZensaNorCustoc51", Me)
         EcrireXML_Lang(".\control.xml", My.Forms.My_WDP_Metro_background, "My7Orb_Appc52", My.Forms.My_WDP_Metro_background)
     End Sub

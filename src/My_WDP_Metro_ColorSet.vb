@@ -92,7 +92,7 @@ Public Class My_WDP_Metro_ColorSet
         Dim iter_author As System.Xml.XPath.XPathNodeIterator = nav.Select("/ThemeSet/Theme/" + ZipFileName)
         ' Counting goes on from the Launcher's progress bar value, so the count shown includes
         ' earlier progress.
-        Dim HBorder As Integer = My.Forms.Launcher.ProgressBar1.Value
+        Dim FoundCount As Integer = My.Forms.Launcher.ProgressBar1.Value
         While iter_author.MoveNext()
             ' Any failure here drops the whole row silently, but the counter below still advances.
             Try
@@ -189,9 +189,9 @@ exitImg_1:
 
             Catch ex As Exception
             End Try
-            HBorder = HBorder + 1
-            My.Forms.Launcher.MyWDPMCS_Desc.Text = "ZensaNor_Tools - Pro Searching For ColorSet File on Your WindowsXXX Folder - " & HBorder & " Items Found ..."
-            My.Forms.Launcher.ProgressBar1.Value = HBorder
+            FoundCount = FoundCount + 1
+            My.Forms.Launcher.MyWDPMCS_Desc.Text = "ZensaNor_Tools - Pro Searching For ColorSet File on Your WindowsXXX Folder - " & FoundCount & " Items Found ..."
+            My.Forms.Launcher.ProgressBar1.Value = FoundCount
             Application.DoEvents()
         End While
         '## IDLE OBJECT - Fin des opérations

@@ -20,7 +20,7 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         If FileBrowser.ShowDialog() = System.Windows.Forms.DialogResult.OK Then ImagePicture.Image = Image.FromFile(FileBrowser.FileName)
     End Sub
 
-    Private Sub Upload_Cusmm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
+    Private Sub UploadColorSet(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
 
         ProgressBar.Maximum = 100
         ProgressBar.Value = 0
@@ -79,11 +79,11 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         xmlElement.AppendChild(xmlDoc)
         xmlElement4 = sheet.CreateElement("ColorData")
         '===ENCODE ICON START===
-        Dim dum3 As New MemoryStream
-        ImagePicture.Image.Save(dum3, System.Drawing.Imaging.ImageFormat.Png)
-        xmlElement4.InnerText = Convert.ToBase64String(dum3.ToArray(), System.Base64FormattingOptions.InsertLineBreaks)
-        dum3.Close()
-        dum3.Dispose()
+        Dim imageStream As New MemoryStream
+        ImagePicture.Image.Save(imageStream, System.Drawing.Imaging.ImageFormat.Png)
+        xmlElement4.InnerText = Convert.ToBase64String(imageStream.ToArray(), System.Base64FormattingOptions.InsertLineBreaks)
+        imageStream.Close()
+        imageStream.Dispose()
         '===ENCODED IMAGE DONE===
         xmlElement.AppendChild(xmlElement4)
         sheet.DocumentElement.InsertBefore(xmlElement, sheet.DocumentElement.LastChild)
