@@ -41,14 +41,14 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         XMLWrite = Nothing
         '===END OF XML
         '===EDIT XML 
-        Dim xmlDoc As XmlNode
+        Dim dateElement As XmlNode
         Dim xmlElement As XmlElement
         Dim xmlElement1 As XmlElement
         Dim xmlElement2 As XmlElement
         Dim xmlElement3 As XmlElement
         Dim xmlElement4 As XmlElement
         Dim xmlElement5 As XmlElement
-        Dim Artist As XmlElement
+        Dim descElement As XmlElement
         Dim Month As String
         Dim sheet As System.Xml.XmlDocument = New XmlDocument()
         sheet.XmlResolver = Nothing
@@ -67,16 +67,16 @@ Public Class ZensaNorMetroColorSet_Share_Upload
         xmlElement1 = sheet.CreateElement("Artist")
         xmlElement1.InnerText = KeyTextBox.Text
         xmlElement.AppendChild(xmlElement1)
-        Artist = sheet.CreateElement("Desc")
-        Artist.InnerText = DescriptionTextBox.Text
-        xmlElement.AppendChild(Artist)
-        xmlDoc = sheet.CreateElement("Date")
+        descElement = sheet.CreateElement("Desc")
+        descElement.InnerText = DescriptionTextBox.Text
+        xmlElement.AppendChild(descElement)
+        dateElement = sheet.CreateElement("Date")
         Month = Now.Month()
         If Month < 10 Then
             Month = "0" & Month
         End If
-        xmlDoc.InnerText = Now.Day() & "/" & Month & "/" & Now.Year()
-        xmlElement.AppendChild(xmlDoc)
+        dateElement.InnerText = Now.Day() & "/" & Month & "/" & Now.Year()
+        xmlElement.AppendChild(dateElement)
         xmlElement4 = sheet.CreateElement("ColorData")
         '===ENCODE ICON START===
         Dim imageStream As New MemoryStream
