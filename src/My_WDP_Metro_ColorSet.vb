@@ -245,11 +245,11 @@ exitImg_1:
                     Using f As Font = New Font("Tahoma", 12)
                         Using brush As Brush = New SolidBrush(Color.Transparent)
                             g.DrawString("####", f, brush, 1, 1)
-                            GoTo retry_photoFullBase
+                            GoTo exitImg_0
                         End Using
                     End Using
                 End Using
-retry_photoFullBase:
+exitImg_0:
 
                 '## Création de l'image x PNG .22x22 & couleur choisie
                 Dim pngIcoColorIMg As New Bitmap(22, 22, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
@@ -261,11 +261,11 @@ retry_photoFullBase:
                     Using f As Font = New Font("Tahoma", 12)
                         Using brush As Brush = New SolidBrush(Color.Transparent)
                             g.DrawString("####", f, brush, 1, 1)
-                            GoTo forceExitURL_1
+                            GoTo exitImg_1
                         End Using
                     End Using
                 End Using
-forceExitURL_1:
+exitImg_1:
                 Dim OutputImgPng As Image = CType(pngIcoImg.Clone, Image)
                 Dim g2 As Graphics = System.Drawing.Graphics.FromImage(OutputImgPng)
                 g2.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
