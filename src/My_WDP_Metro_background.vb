@@ -553,7 +553,7 @@ Public Class [My_WDP_Metro_background]
                         AppFiles.BackgroundPicture.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
                     End If
                 Catch
-                    ' Any failure in the layout falls back to saving AppFiles.BackgroundPicture as it stands at
+                    ' Any failure in the layout falls back to saving BackgroundPicture as it stands at
                     ' that moment, under a new timestamped name.
                     checkTempFiles = Temp_File & "\Background_ImageCustom" & Now.TimeOfDay.ToString.Replace(":", String.Empty).Replace(".", String.Empty) & ".png"
                     AppFiles.BackgroundPicture.Save(checkTempFiles, System.Drawing.Imaging.ImageFormat.Png)
